@@ -1,0 +1,70 @@
+Namespace Fin
+Partial Class frmWebServisInit
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents pnlSQL0 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents pnlSQL As System.Windows.Forms.GroupBox
+    Friend WithEvents btnPrebaci As System.Windows.Forms.Button
+    Friend WithEvents btmPomoc As System.Windows.Forms.Button
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents lblPocDat As System.Windows.Forms.Label
+    Friend WithEvents lblBrojDanaSQL As System.Windows.Forms.Label
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents lblDate As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents btnTestWebServis As System.Windows.Forms.Button
+    Friend WithEvents rbtDirektno As System.Windows.Forms.RadioButton
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents rbtPrekoWebServisa As System.Windows.Forms.RadioButton
+    Friend WithEvents pnlDemo3 As System.Windows.Forms.GroupBox
+    Friend WithEvents pnlDemo As System.Windows.Forms.Panel
+    Friend WithEvents btnPrebaci2 As System.Windows.Forms.Button
+    Friend WithEvents btnPomoc2 As System.Windows.Forms.Button
+    Friend WithEvents lblMaxProstor As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents lblProstor As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents lblDatumIsteka As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents lblDatumIsteka2 As System.Windows.Forms.Label
+    Friend WithEvents lblBrojDana2 As System.Windows.Forms.Label
+    Friend WithEvents lblEmail As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents lblBrojDana As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents lblDemoPrefiks As System.Windows.Forms.Label
+    Friend WithEvents lblDemo As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents pnlDemo2 As System.Windows.Forms.Panel
+    Friend WithEvents btnDemo As System.Windows.Forms.Button
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents pnlDemo4 As System.Windows.Forms.Panel
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents txtCode As System.Windows.Forms.TextBox
+    Friend WithEvents btnTrazi As System.Windows.Forms.Button
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents txtEmail As System.Windows.Forms.TextBox
+    Friend WithEvents btnPotvrdi As System.Windows.Forms.Button
+    Friend WithEvents pnlKorisnik As System.Windows.Forms.Panel
+    Friend WithEvents chkZapamti As System.Windows.Forms.CheckBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents txtSQLPassword As System.Windows.Forms.TextBox
+    Friend WithEvents txtSQLLoginID As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents rbtKorisnik As System.Windows.Forms.RadioButton
+    Friend WithEvents rbtDemo As System.Windows.Forms.RadioButton
+    Friend WithEvents btnIzlaz As System.Windows.Forms.Button
+    Friend WithEvents rbtInternetSQL As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents txtCrdntLozinka As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents txtCrdntKorisnIme As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+End Class
+End Namespace

@@ -1,0 +1,154 @@
+using System;
+using System.Collections.Generic;
+using System.Drawing;
+using System.ComponentModel;
+using System.Diagnostics;
+using System.Windows.Forms;
+
+namespace Sai_Animation_Assistant_2
+{
+    class ImageManipStuff
+    {
+        Animation animm;
+        ExportingPanel plsw8;
+
+        public ImageManipStuff()
+        {
+
+        }
+
+        /// <summary>
+        /// The loaded image is disposed inside using after being copied, so the file is closed once
+        /// this returns.
+        /// </summary>
+        public Image getReleasedImage(string directoryPath)
+        {
+            using (Image im = Image.FromFile(directoryPath))
+            {
+                Bitmap bmp = new Bitmap(im);
+                return bmp;
+
+            }
+        }
+
+        public Image getReleasedImageIfNew(string directoryPath, string modTime)
+        {
+            if (!System.IO.Directory.GetLastWriteTime(directoryPath).Equals(modTime))
+            {
+                using (Image im = Image.FromFile(directoryPath))
+                {
+                    Bitmap bmp = new Bitmap(im);
+                    return bmp;
+
+                }
+            }
+            else
+                return null;
+        }
+
+        /// <summary>
+        /// Scales to exactly w by h without keeping the aspect ratio.
+        /// </summary>
+        private Bitmap resizeMe(Bitmap b, int w, int h)
+        {
+            Bitmap resized = new Bitmap(w, h);
+            using (Graphics g = Graphics.FromImage(resized))
+            {
+                 g.DrawImage(b, 0, 0, w, h);
+            }
+            return resized;
+        }
+
+
+
+        /// <summary>
+        /// Runs on a worker thread. By use here, the argument holds the output path, quality,
+        /// height, width and frame rate, in that order.
+        /// </summary>
+        private void bgwDW(object sender, DoWorkEventArgs e)
+        {
+
+            string[] genericlist = e.Argument as string[];
+
+            NGif.AnimatedGifEncoder enc = new NGif.AnimatedGifEncoder();
+            enc.Start(genericlist[0]);
+            enc.SetDelay(1 / Int32.Parse(genericlist[4]) * 1000);
+            enc.SetRepeat(0);
+            enc.SetQuality(Int32.Parse(genericlist[1]));
+
+            int h = Int32.Parse(genericlist[2]);
+            int w = Int32.Parse(genericlist[3]);
+
+            foreach (Bitmap bmp in animm.getAllBitmaps())
+            {
+                enc.AddFrame(resizeMe(bmp, w, h));
+            }
+            enc.Finish();
+
+
+        } 
+
+        /// <summary>
+        /// Runs on the UI thread after encoding ends and closes the progress panel.
+        /// </summary>
+        private void bgwF(Object sender, RunWorkerCompletedEventArgs e)
+        {
+            Debug.WriteLine("fg");
+            plsw8.Close();
+        }
+
+        /// <summary>
+        /// The options dialog is modal. A null returnData means it was cancelled, and nothing is
+        /// encoded.
+        /// </summary>
+        public void exportDatGIF(Animation anim, int frameDelay, string location, int xx, int yy)
+        {
+
+            System.ComponentModel.BackgroundWorker muhBGW = new System.ComponentModel.BackgroundWorker();
+            muhBGW.WorkerSupportsCancellation = true;
+            muhBGW.DoWork += new DoWorkEventHandler(bgwDW);
+            muhBGW.RunWorkerCompleted += new RunWorkerCompletedEventHandler(bgwF);
+
+
+            String dataporary = System.IO.Directory.GetCurrentDirectory();
+
+            // Reads the first frame, so at least one frame must be loaded; the export menu items
+            // are enabled only after a successful load.
+            string[] ssss = new string[] {
+            location,
+            frameDelay.ToString(),
+            anim.getBitmap(0).Width.ToString(),
+            anim.getBitmap(0).Height.ToString()};
+
+            ExportOptions expopt = new ExportOptions(ssss);
+            expopt.ShowDialog();
+            string[] cdata = expopt.returnData;
+
+            if (cdata != null)
+            {
+
+                List<object> yyy = new List<Object>();
+
+                foreach (string p in cdata)
+                {
+                    yyy.Add(p);
+                }
+
+
+                // bgwDW reads animm, so it must be set before the worker starts.
+                animm = anim;
+
+                muhBGW.RunWorkerAsync(cdata);
+
+                plsw8 = new ExportingPanel(xx, yy);
+                plsw8.Show();
+            }
+            else
+            {
+                Console.Write("Cancelled");
+                
+            }
+        }
+
+    }
+}
