@@ -14,7 +14,6 @@ Partial Public Class frmWebServisInit
     Inherits System.Windows.Forms.Form
 
     Private WithEvents DAcc As DataAccessLayer.DataAccess
-    Dim tUkVelicina As Object
     Dim SQLPocDat As Object
 
 

@@ -5,15 +5,6 @@ Namespace Fin
 Partial Public Class frmWebServisInit
     Inherits System.Windows.Forms.Form
 
-    Private TSzr As Object
-    Private TBlag As Object
-    Private TPutn As Object
-    Private TKam As Object
-    Private TVirm As Object
-    Private TKontr As Object
-    Private THon As Object
-    Private TtkBrojKrsnk As Object
-
     ''' <summary>
     ''' Validates the chosen connection and then commits it: hosted use is refused on an expired
     ''' licence, and may be refused on a full quota or an inactive module. It then sets the shared

@@ -7,17 +7,6 @@ Partial Public Class frmWebServisInit
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Per-module values copied from the matching subscriber row; each lookup first resets them to
-    ''' 0, so a null column or an unknown prefix leaves 0 rather than an earlier subscriber's value.
-    ''' </summary>
-    Dim TRob As Object
-    Dim TMlp As Object
-    Dim TMat As Object
-    Dim TProiz As Object
-    Dim TPla As Object
-    Dim TOsnsr As Object
-
-    ''' <summary>
     ''' Looks up the subscriber by prefix, fills the labels and module fields, stamps the last login
     ''' and saves; returns True when found, False when not.
     ''' </summary>
