@@ -1,0 +1,101 @@
+Imports System.IO
+Imports System.Xml
+Imports Fin
+
+Public Class WebServisInitTests
+    Private ReadOnly baza As String = AppDomain.CurrentDomain.BaseDirectory
+
+    Private Function Stavka(ByVal putanja As String, ByVal tip As String) As String
+        Dim xmlDoc As New XmlDocument
+        xmlDoc.Load(putanja)
+        Return xmlDoc.SelectSingleNode("//Stavka[@type='" & tip & "']").InnerText
+    End Function
+
+    <Fact>
+    Public Sub CreatesTheSettingsReadsThemBackAndOkSavesTheDirectMode()
+        File.Delete(baza & "\CloudIni.XML")
+        ' A module's own settings beside new cloud settings force the direct mode.
+        File.WriteAllText(baza & "KnjigIni.XML", "<Postava/>")
+        Try
+            Using poruke As New Poruke, frm As New frmWebServisInit
+                frm.Show()
+                Assert.True(File.Exists(ZDekl.PostavaSQLPath))
+                Assert.True(frm.rbtDirektno.Checked)
+                frm.txtSQLLoginID.Text = "korisnik"
+                frm.txtSQLPassword.Text = "tajna"
+                frm.chkZapamti.Checked = True
+                Klikni(frm, "btnIzlaz_Click")
+                Assert.False(frm.Visible)
+            End Using
+            Assert.Equal("0", Stavka(ZDekl.PostavaSQLPath, "lokalniSQL"))
+            Assert.Equal("1", Stavka(ZDekl.PostavaSQLPath, "demoSQL"))
+            Assert.Equal("korisnik", Stavka(ZDekl.PostavaSQLPath, "SQLLoginID"))
+            Assert.NotEqual("tajna", Stavka(ZDekl.PostavaSQLPath, "SQLPassword"))
+            File.Delete(baza & "KnjigIni.XML")
+            Using poruke As New Poruke, frm As New frmWebServisInit
+                frm.Show()
+                Assert.True(frm.rbtDirektno.Checked)
+                Assert.Equal("korisnik", frm.txtSQLLoginID.Text)
+                Assert.Equal("tajna", frm.txtSQLPassword.Text)
+            End Using
+        Finally
+            File.Delete(baza & "KnjigIni.XML")
+            File.Delete(ZDekl.PostavaSQLPath)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub EachChoiceShowsItsPanelAndAnEmptyEmailIsRefused()
+        File.Delete(baza & "\CloudIni.XML")
+        File.WriteAllText(baza & "KnjigIni.XML", "<Postava/>")
+        Try
+            Using poruke As New Poruke, frm As New frmWebServisInit
+                frm.Show()
+                frm.rbtInternetSQL.PerformClick()
+                Assert.True(frm.pnlDemo3.Visible)
+                Assert.False(frm.pnlSQL.Visible)
+                frm.rbtKorisnik.PerformClick()
+                Assert.True(frm.pnlKorisnik.Visible)
+                Assert.False(frm.pnlDemo2.Visible)
+                Assert.True(frm.Button1.Enabled)
+                frm.rbtDemo.PerformClick()
+                Assert.True(frm.pnlDemo2.Visible)
+                Assert.False(frm.pnlKorisnik.Visible)
+                frm.btnDemo.PerformClick()
+                Assert.True(frm.pnlDemo4.Visible)
+                poruke.Tekstovi.Clear()
+                frm.btnTrazi.PerformClick()
+                Assert.Equal({"Niste upisali e-mail adresu."}, poruke.Tekstovi)
+                frm.rbtDirektno.PerformClick()
+                Assert.True(frm.pnlSQL.Visible)
+                Assert.False(frm.pnlDemo3.Visible)
+            End Using
+        Finally
+            File.Delete(baza & "KnjigIni.XML")
+            File.Delete(ZDekl.PostavaSQLPath)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ReadsTheModulesWebServiceSettings()
+        ZDekl.TMODUL = 1
+        Try
+            Using frm As New frmWebServisInit
+                File.Delete(baza & "FinIni.XML")
+                Assert.False(frm.PostojiLiPostava())
+                File.WriteAllText(baza & "FinIni.XML", "<Postava><Stavka type=""IP_webservisa"">server1</Stavka>" &
+                    "<Stavka type=""NacinPristupaWS"">3x</Stavka><Stavka type=""CrdntKorisnIme"">ime</Stavka></Postava>")
+                ZDekl.CrdntLozinka = "prije"
+                Assert.True(frm.PostojiLiPostava())
+                frm.UcitajWSPostavu()
+                Assert.Equal("server1", ZDekl.IP_webservisa)
+                Assert.Equal(3.0, ZDekl.NacinPristupaWS)
+                Assert.Equal("ime", ZDekl.CrdntKorisnIme)
+                Assert.Equal("prije", ZDekl.CrdntLozinka)
+            End Using
+        Finally
+            ZDekl.TMODUL = 0
+            File.Delete(baza & "FinIni.XML")
+        End Try
+    End Sub
+End Class
