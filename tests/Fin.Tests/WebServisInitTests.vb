@@ -98,4 +98,30 @@ Public Class WebServisInitTests
             File.Delete(baza & "FinIni.XML")
         End Try
     End Sub
+    <Fact>
+    Public Sub AnExpiredTrialOnlyPreviewsAndAnExpiredCloudIsRefused()
+        File.Delete(baza & "\CloudIni.XML")
+        File.WriteAllText(baza & "KnjigIni.XML", "<Postava/>")
+        Try
+            Using poruke As New Poruke, frm As New frmWebServisInit
+                frm.Show()
+                frm.rbtInternetSQL.Checked = True
+                frm.lblBrojDana.Text = "0 dana"
+                poruke.Tekstovi.Clear()
+                Klikni(frm, "btnIzlaz_Click")
+                Assert.True(frm.Visible)
+                Assert.StartsWith("Isteklo vam je vrijeme", poruke.Tekstovi.Single())
+                Assert.Equal("1", Stavka(ZDekl.PostavaSQLPath, "lokalniSQL"))
+                frm.rbtDirektno.Checked = True
+                frm.lblBrojDanaSQL.Text = "0 dana"
+                Klikni(frm, "btnIzlaz_Click")
+                Assert.True(ZDekl.SAMOPREGLED)
+                Assert.False(frm.Visible)
+            End Using
+        Finally
+            ZDekl.SAMOPREGLED = False
+            File.Delete(baza & "KnjigIni.XML")
+            File.Delete(ZDekl.PostavaSQLPath)
+        End Try
+    End Sub
 End Class
