@@ -11,69 +11,75 @@ Public Class WebServisInitTests
         Return xmlDoc.SelectSingleNode("//Stavka[@type='" & tip & "']").InnerText
     End Function
 
-    <Fact>
-    Public Sub CreatesTheSettingsReadsThemBackAndOkSavesTheDirectMode()
+    ''' <summary>
+    ''' Runs a test on new cloud settings beside a module's own settings, which force the direct mode.
+    ''' </summary>
+    Private Sub UzNovuPostavu(ByVal test As Action)
         File.Delete(baza & "\CloudIni.XML")
-        ' A module's own settings beside new cloud settings force the direct mode.
         File.WriteAllText(baza & "KnjigIni.XML", "<Postava/>")
         Try
-            Using poruke As New Poruke, frm As New frmWebServisInit
-                frm.Show()
-                Assert.True(File.Exists(ZDekl.PostavaSQLPath))
-                Assert.True(frm.rbtDirektno.Checked)
-                frm.txtSQLLoginID.Text = "korisnik"
-                frm.txtSQLPassword.Text = "tajna"
-                frm.chkZapamti.Checked = True
-                Klikni(frm, "btnIzlaz_Click")
-                Assert.False(frm.Visible)
-            End Using
-            Assert.Equal("0", Stavka(ZDekl.PostavaSQLPath, "lokalniSQL"))
-            Assert.Equal("1", Stavka(ZDekl.PostavaSQLPath, "demoSQL"))
-            Assert.Equal("korisnik", Stavka(ZDekl.PostavaSQLPath, "SQLLoginID"))
-            Assert.NotEqual("tajna", Stavka(ZDekl.PostavaSQLPath, "SQLPassword"))
-            File.Delete(baza & "KnjigIni.XML")
-            Using poruke As New Poruke, frm As New frmWebServisInit
-                frm.Show()
-                Assert.True(frm.rbtDirektno.Checked)
-                Assert.Equal("korisnik", frm.txtSQLLoginID.Text)
-                Assert.Equal("tajna", frm.txtSQLPassword.Text)
-            End Using
+            test()
         Finally
+            ZDekl.SAMOPREGLED = False
             File.Delete(baza & "KnjigIni.XML")
             File.Delete(ZDekl.PostavaSQLPath)
         End Try
     End Sub
 
     <Fact>
+    Public Sub CreatesTheSettingsReadsThemBackAndOkSavesTheDirectMode()
+        UzNovuPostavu(
+            Sub()
+                Using poruke As New Poruke, frm As New frmWebServisInit
+                    frm.Show()
+                    Assert.True(File.Exists(ZDekl.PostavaSQLPath))
+                    Assert.True(frm.rbtDirektno.Checked)
+                    frm.txtSQLLoginID.Text = "korisnik"
+                    frm.txtSQLPassword.Text = "tajna"
+                    frm.chkZapamti.Checked = True
+                    Klikni(frm, "btnIzlaz_Click")
+                    Assert.False(frm.Visible)
+                End Using
+                Assert.Equal("0", Stavka(ZDekl.PostavaSQLPath, "lokalniSQL"))
+                Assert.Equal("1", Stavka(ZDekl.PostavaSQLPath, "demoSQL"))
+                Assert.Equal("korisnik", Stavka(ZDekl.PostavaSQLPath, "SQLLoginID"))
+                Assert.NotEqual("tajna", Stavka(ZDekl.PostavaSQLPath, "SQLPassword"))
+                File.Delete(baza & "KnjigIni.XML")
+                Using poruke As New Poruke, frm As New frmWebServisInit
+                    frm.Show()
+                    Assert.True(frm.rbtDirektno.Checked)
+                    Assert.Equal("korisnik", frm.txtSQLLoginID.Text)
+                    Assert.Equal("tajna", frm.txtSQLPassword.Text)
+                End Using
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub EachChoiceShowsItsPanelAndAnEmptyEmailIsRefused()
-        File.Delete(baza & "\CloudIni.XML")
-        File.WriteAllText(baza & "KnjigIni.XML", "<Postava/>")
-        Try
-            Using poruke As New Poruke, frm As New frmWebServisInit
-                frm.Show()
-                frm.rbtInternetSQL.PerformClick()
-                Assert.True(frm.pnlDemo3.Visible)
-                Assert.False(frm.pnlSQL.Visible)
-                frm.rbtKorisnik.PerformClick()
-                Assert.True(frm.pnlKorisnik.Visible)
-                Assert.False(frm.pnlDemo2.Visible)
-                Assert.True(frm.Button1.Enabled)
-                frm.rbtDemo.PerformClick()
-                Assert.True(frm.pnlDemo2.Visible)
-                Assert.False(frm.pnlKorisnik.Visible)
-                frm.btnDemo.PerformClick()
-                Assert.True(frm.pnlDemo4.Visible)
-                poruke.Tekstovi.Clear()
-                frm.btnTrazi.PerformClick()
-                Assert.Equal({"Niste upisali e-mail adresu."}, poruke.Tekstovi)
-                frm.rbtDirektno.PerformClick()
-                Assert.True(frm.pnlSQL.Visible)
-                Assert.False(frm.pnlDemo3.Visible)
-            End Using
-        Finally
-            File.Delete(baza & "KnjigIni.XML")
-            File.Delete(ZDekl.PostavaSQLPath)
-        End Try
+        UzNovuPostavu(
+            Sub()
+                Using poruke As New Poruke, frm As New frmWebServisInit
+                    frm.Show()
+                    frm.rbtInternetSQL.PerformClick()
+                    Assert.True(frm.pnlDemo3.Visible)
+                    Assert.False(frm.pnlSQL.Visible)
+                    frm.rbtKorisnik.PerformClick()
+                    Assert.True(frm.pnlKorisnik.Visible)
+                    Assert.False(frm.pnlDemo2.Visible)
+                    Assert.True(frm.Button1.Enabled)
+                    frm.rbtDemo.PerformClick()
+                    Assert.True(frm.pnlDemo2.Visible)
+                    Assert.False(frm.pnlKorisnik.Visible)
+                    frm.btnDemo.PerformClick()
+                    Assert.True(frm.pnlDemo4.Visible)
+                    poruke.Tekstovi.Clear()
+                    frm.btnTrazi.PerformClick()
+                    Assert.Equal({"Niste upisali e-mail adresu."}, poruke.Tekstovi)
+                    frm.rbtDirektno.PerformClick()
+                    Assert.True(frm.pnlSQL.Visible)
+                    Assert.False(frm.pnlDemo3.Visible)
+                End Using
+            End Sub)
     End Sub
 
     <Fact>
@@ -100,28 +106,23 @@ Public Class WebServisInitTests
     End Sub
     <Fact>
     Public Sub AnExpiredTrialOnlyPreviewsAndAnExpiredCloudIsRefused()
-        File.Delete(baza & "\CloudIni.XML")
-        File.WriteAllText(baza & "KnjigIni.XML", "<Postava/>")
-        Try
-            Using poruke As New Poruke, frm As New frmWebServisInit
-                frm.Show()
-                frm.rbtInternetSQL.Checked = True
-                frm.lblBrojDana.Text = "0 dana"
-                poruke.Tekstovi.Clear()
-                Klikni(frm, "btnIzlaz_Click")
-                Assert.True(frm.Visible)
-                Assert.StartsWith("Isteklo vam je vrijeme", poruke.Tekstovi.Single())
-                Assert.Equal("1", Stavka(ZDekl.PostavaSQLPath, "lokalniSQL"))
-                frm.rbtDirektno.Checked = True
-                frm.lblBrojDanaSQL.Text = "0 dana"
-                Klikni(frm, "btnIzlaz_Click")
-                Assert.True(ZDekl.SAMOPREGLED)
-                Assert.False(frm.Visible)
-            End Using
-        Finally
-            ZDekl.SAMOPREGLED = False
-            File.Delete(baza & "KnjigIni.XML")
-            File.Delete(ZDekl.PostavaSQLPath)
-        End Try
+        UzNovuPostavu(
+            Sub()
+                Using poruke As New Poruke, frm As New frmWebServisInit
+                    frm.Show()
+                    frm.rbtInternetSQL.Checked = True
+                    frm.lblBrojDana.Text = "0 dana"
+                    poruke.Tekstovi.Clear()
+                    Klikni(frm, "btnIzlaz_Click")
+                    Assert.True(frm.Visible)
+                    Assert.StartsWith("Isteklo vam je vrijeme", poruke.Tekstovi.Single())
+                    Assert.Equal("1", Stavka(ZDekl.PostavaSQLPath, "lokalniSQL"))
+                    frm.rbtDirektno.Checked = True
+                    frm.lblBrojDanaSQL.Text = "0 dana"
+                    Klikni(frm, "btnIzlaz_Click")
+                    Assert.True(ZDekl.SAMOPREGLED)
+                    Assert.False(frm.Visible)
+                End Using
+            End Sub)
     End Sub
 End Class
