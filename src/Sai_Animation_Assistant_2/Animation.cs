@@ -26,6 +26,8 @@ namespace Sai_Animation_Assistant_2
         public int getAnimation(string sourceDirectory, string extension, ImageManipStuff muhImageManips)
         {
             string[] frameLocationsTemp = System.IO.Directory.GetFiles(sourceDirectory, "*." + extension);
+            // Numbered names (1.png, 2.png, 10.png) first by their number, then the rest alphabetically.
+            frameLocationsTemp = frameLocationsTemp.OrderBy(f => long.TryParse(System.IO.Path.GetFileNameWithoutExtension(f), out long n) ? n : long.MaxValue).ThenBy(f => f).ToArray();
 
             if (frameLocationsTemp.Length < 1)
                 return 0;
@@ -38,9 +40,9 @@ namespace Sai_Animation_Assistant_2
 
                 frameLocations.Add(str);
 
-                // The name is the text after the last backslash, so "C:\frames\3.png" gives
-                // "3.png".
-                string[] sSplit = str.Split('\\');
+                // The name is the text after the last backslash or slash, so "C:\frames\3.png" and
+                // "/frames/3.png" give "3.png".
+                string[] sSplit = str.Split('\\', '/');
                 i = sSplit.Length - 1;
 
                 frameNames.Add(sSplit[i]);
