@@ -72,7 +72,7 @@ namespace Sai_Animation_Assistant_2
 
             NGif.AnimatedGifEncoder enc = new NGif.AnimatedGifEncoder();
             enc.Start(genericlist[0]);
-            enc.SetDelay(1 / Int32.Parse(genericlist[4]) * 1000);
+            enc.SetDelay(1000 / Int32.Parse(genericlist[4]));
             enc.SetRepeat(0);
             enc.SetQuality(Int32.Parse(genericlist[1]));
 
