@@ -35,8 +35,7 @@ namespace NGif
         }
 
         /// <summary>
-        /// NGif's colour sampling interval; ImageSharp's quantizer has no such setting, so it is
-        /// kept unused.
+        /// ImageSharp's GIF encoder has no setting that this number matches, so it is unused.
         /// </summary>
         public void SetQuality(int quality)
         {
