@@ -51,11 +51,15 @@ Public Class ValueItems
     Friend Column As C1DataColumn
     Public Property Translate As Boolean
     Public Property CycleOnClick As Boolean
-    Public ReadOnly Property Values As New List(Of ValueItem)
+    Public ReadOnly Property Values As New System.ComponentModel.BindingList(Of ValueItem)
+
+    Public Sub New()
+        AddHandler Values.ListChanged, Sub() If _presentation = PresentationEnum.CheckBox Then Column.Grid.PostaviCheckBox(Column)
+    End Sub
 
     ''' <summary>
     ''' A check box presentation swaps the bound column for a check box column whose checked and
-    ''' unchecked values are the values of the items displayed as True and False.
+    ''' unchecked values are the values of the items displayed as True and False, as they are added.
     ''' </summary>
     Public Property Presentation As PresentationEnum
         Get
@@ -160,33 +164,30 @@ Public Class C1TrueDBGrid
         Me.DataSource = dataSource
     End Sub
 
-    Public Property Row As Integer
+    Public ReadOnly Property Row As Integer
         Get
             Return If(CurrentCell Is Nothing, -1, CurrentCell.RowIndex)
         End Get
-        Set(ByVal value As Integer)
-            CurrentCell = Rows(value).Cells(Math.Max(Col, 0))
-        End Set
     End Property
 
-    Public Property Col As Integer
+    Public ReadOnly Property Col As Integer
         Get
             Return If(CurrentCell Is Nothing, -1, CurrentCell.ColumnIndex)
         End Get
-        Set(ByVal value As Integer)
-            CurrentCell = Rows(Math.Max(Row, 0)).Cells(value)
-        End Set
     End Property
 
     Friend Sub PostaviCheckBox(ByVal column As C1DataColumn)
-        Dim stari = MyBase.Columns(column.DataField)
-        Dim novi As New DataGridViewCheckBoxColumn With {.Name = stari.Name, .DataPropertyName = column.DataField, .HeaderText = stari.HeaderText}
+        Dim stupac = TryCast(MyBase.Columns(column.DataField), DataGridViewCheckBoxColumn)
+        If stupac Is Nothing Then
+            Dim stari = MyBase.Columns(column.DataField)
+            stupac = New DataGridViewCheckBoxColumn With {.Name = stari.Name, .DataPropertyName = column.DataField, .HeaderText = stari.HeaderText}
+            Dim index = stari.Index
+            MyBase.Columns.RemoveAt(index)
+            MyBase.Columns.Insert(index, stupac)
+        End If
         For Each v In column.ValueItems.Values
-            If Equals(v.DisplayValue, True) Then novi.TrueValue = v.Value Else novi.FalseValue = v.Value
+            If Equals(v.DisplayValue, True) Then stupac.TrueValue = v.Value Else stupac.FalseValue = v.Value
         Next
-        Dim index = stari.Index
-        MyBase.Columns.RemoveAt(index)
-        MyBase.Columns.Insert(index, novi)
     End Sub
 
     Protected Overrides Sub OnCurrentCellDirtyStateChanged(ByVal e As EventArgs)
