@@ -77,10 +77,15 @@ Partial Public Class frmWebServisInit
         For Each k As Control In {pnlSQL0, GroupBox1, btnTestiraj, rbtPrekoWebServisa, btnTestWebServis, btnOKSQL}
             k.Visible = False
         Next
-        pnlSQL.Location = New Point(7, 91)
-        pnlDemo3.Location = New Point(7, 91)
-        pnlDemo3.Height = 170
-        ClientSize = New Size(337, 297)
+        ' Places come from the form's own controls, which the font has already scaled: the chosen
+        ' panel takes GroupBox1's place, DEMO's panels sit where pnlKorisnik sits, and the window
+        ' ends just past the buttons.
+        pnlSQL.Location = GroupBox1.Location
+        pnlDemo3.Bounds = GroupBox1.Bounds
+        pnlDemo.Top = pnlKorisnik.Top - 50
+        pnlDemo2.Top = pnlKorisnik.Top
+        pnlDemo4.Top = pnlKorisnik.Top
+        ClientSize = New Size(btnIzlaz.Right + GroupBox1.Left, btnIzlaz.Bottom + GroupBox1.Left)
     End Sub
 End Class
 End Namespace

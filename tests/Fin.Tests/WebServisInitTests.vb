@@ -60,23 +60,30 @@ Public Class WebServisInitTests
             Sub()
                 Using poruke As New Poruke, frm As New frmWebServisInit
                     frm.Show()
+                    ' A panel shown lies whole inside its parent, and the parent inside the window.
+                    Dim cijeli = Sub(panel As Control)
+                                     Assert.True(panel.Visible, panel.Name)
+                                     Assert.True(panel.Parent.ClientRectangle.Contains(panel.Bounds), panel.Name)
+                                 End Sub
                     frm.rbtInternetSQL.PerformClick()
-                    Assert.True(frm.pnlDemo3.Visible)
+                    For Each k As Control In {frm.pnlDemo3, frm.Button1, frm.btnIzlaz}
+                        cijeli(k)
+                    Next
                     Assert.False(frm.pnlSQL.Visible)
                     frm.rbtKorisnik.PerformClick()
-                    Assert.True(frm.pnlKorisnik.Visible)
+                    cijeli(frm.pnlKorisnik)
                     Assert.False(frm.pnlDemo2.Visible)
                     Assert.True(frm.Button1.Enabled)
                     frm.rbtDemo.PerformClick()
-                    Assert.True(frm.pnlDemo2.Visible)
+                    cijeli(frm.pnlDemo2)
                     Assert.False(frm.pnlKorisnik.Visible)
                     frm.btnDemo.PerformClick()
-                    Assert.True(frm.pnlDemo4.Visible)
+                    cijeli(frm.pnlDemo4)
                     poruke.Tekstovi.Clear()
                     frm.btnTrazi.PerformClick()
                     Assert.Equal({"Niste upisali e-mail adresu."}, poruke.Tekstovi)
                     frm.rbtDirektno.PerformClick()
-                    Assert.True(frm.pnlSQL.Visible)
+                    cijeli(frm.pnlSQL)
                     Assert.False(frm.pnlDemo3.Visible)
                 End Using
             End Sub)
