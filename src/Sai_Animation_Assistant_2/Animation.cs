@@ -83,7 +83,7 @@ namespace Sai_Animation_Assistant_2
         }
 
         /// <summary>
-        /// The index wraps in both directions: with 5 frames, 7 maps to 2 and -1 maps to 4. Any
+        /// The index wraps in both directions: with 5 frames, 7 maps to 2 and -1 and -6 map to 4. Any
         /// exception, such as on an empty list, shows a message box and returns null.
         /// </summary>
         public Image getFrame(int frameNumber)
@@ -95,7 +95,7 @@ namespace Sai_Animation_Assistant_2
                     if (frameNumber >= 0)
                     returnFrame = frames.ElementAt(frameNumber % frames.Count);
                 else if (frameNumber < 0)
-                    returnFrame = frames.ElementAt((frameNumber + frames.Count) % frames.Count);
+                    returnFrame = frames.ElementAt((frameNumber % frames.Count + frames.Count) % frames.Count);
 
                 return returnFrame;
             }
@@ -112,7 +112,7 @@ namespace Sai_Animation_Assistant_2
             if(frameNumber >= 0)
                 return frameNames.ElementAt(frameNumber%frameNames.Count);
             else if (frameNumber < 0)
-                return frameNames.ElementAt((frameNumber+frames.Count)  % frameNames.Count);
+                return frameNames.ElementAt((frameNumber % frameNames.Count + frameNames.Count) % frameNames.Count);
 
             return "";
         }
@@ -123,7 +123,7 @@ namespace Sai_Animation_Assistant_2
                 if (frameNumber >= 0)
                     return frameLocations.ElementAt(frameNumber % frameLocations.Count);
                 else if (frameNumber < 0)
-                    return frameLocations.ElementAt((frameNumber + frames.Count) % frameLocations.Count);
+                    return frameLocations.ElementAt((frameNumber % frameLocations.Count + frameLocations.Count) % frameLocations.Count);
 
                 return "";
             }
@@ -155,13 +155,14 @@ namespace Sai_Animation_Assistant_2
             }
 
             /// <summary>
-            /// Disposes the cached images but leaves them in the list, so they must not be drawn
-            /// again until getAnimation reloads.
+            /// Disposes the cached images and empties the list, so frameCount is 0 until
+            /// getAnimation loads again.
             /// </summary>
             public void release()
             {
                 foreach (Image mee in frames)
                     mee.Dispose();
+                frames.Clear();
             }
 
     }

@@ -35,8 +35,13 @@ namespace Sai_Animation_Assistant_2.Tests
         {
             Ui.Run(Ui.Frames("1.png", "2.png", "3.png"), f =>
             {
-                Ui.Call(f, "ButtonRegress_Click");
-                Assert.Equal("3.png", Ui.Label(f));
+                var back = new List<string>();
+                for (int i = 0; i < 7; i++)
+                {
+                    Ui.Call(f, "ButtonRegress_Click");
+                    back.Add(Ui.Label(f));
+                }
+                Assert.Equal(new[] { "3.png", "2.png", "1.png", "3.png", "2.png", "1.png", "3.png" }, back);
                 Assert.Equal(Ui.Colour("3.png"), Ui.Shown(f));
                 Ui.Call(f, "ButtonProgress_Click");
                 Assert.Equal("1.png", Ui.Label(f));
@@ -135,6 +140,16 @@ namespace Sai_Animation_Assistant_2.Tests
                 Ui.Call(f, "toolStripMenuItem1_Click");
                 Assert.Equal("Invalid directory!", message());
                 Assert.Equal(2, Ui.Get<Animation>(f, "muhAnimation").frameCount);
+
+                Ui.AnswerFolder(Ui.Frames());
+                message = Ui.AnswerMessage();
+                Ui.Call(f, "toolStripMenuItem1_Click");
+                Assert.StartsWith("No image files with the '.png' extension found in", message());
+                Assert.Equal(0, Ui.Get<Animation>(f, "muhAnimation").frameCount);
+                Assert.Null(Ui.Get<PictureBox>(f, "pictureBoxMain").Image);
+                Ui.AnswerFolder(other);
+                Ui.Call(f, "toolStripMenuItem1_Click");
+                Assert.Equal(Ui.Colour("4.png"), Ui.Shown(f));
             });
         }
 
