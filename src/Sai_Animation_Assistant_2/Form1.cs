@@ -87,6 +87,7 @@ namespace Sai_Animation_Assistant_2
             
             System.Console.WriteLine("AAAAAA");
             flipSSButton(0);
+            ButtonStartStop.Tag = "0";
             
         }
 
@@ -203,7 +204,8 @@ namespace Sai_Animation_Assistant_2
 
         /// <summary>
         /// Runs on the worker thread. Each pass advances one frame, then sleeps 1000/frameRate ms,
-        /// so 4 FPS gives 250 ms. An exception is counted and logged, and playback continues.
+        /// so 4 FPS gives 250 ms. The refresh and the picture are invoked on the UI thread. An
+        /// exception is counted and logged, and playback continues.
         /// </summary>
         private void updatePictureBoxAnim(Object senderObject, DoWorkEventArgs dwea)
         {
@@ -213,7 +215,7 @@ namespace Sai_Animation_Assistant_2
             while (!muhBGW.CancellationPending)
             {
                 if (autoRefresh)
-                    refreshAnimation();
+                    Invoke((MethodInvoker)refreshAnimation);
 
                 if (muhAnimation.frameCount > 0)
                 {
@@ -224,7 +226,13 @@ namespace Sai_Animation_Assistant_2
                         // the frame count.
                         muhAnimation.currentFrame = muhAnimation.currentFrame + 1;
                         
-                            pictureBoxMain.Image = muhAnimation.getFrame(muhAnimation.currentFrame);
+                            // A refresh on the UI thread may have emptied the frames since the check
+                            // above, so the invoked update checks again.
+                            Invoke((MethodInvoker)(() =>
+                            {
+                                if (muhAnimation.frameCount > 0)
+                                    pictureBoxMain.Image = muhAnimation.getFrame(muhAnimation.currentFrame);
+                            }));
 
                             // The frame number travels as the progress value so BGWProgress can
                             // show its name on the UI thread.

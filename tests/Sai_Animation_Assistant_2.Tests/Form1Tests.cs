@@ -74,7 +74,12 @@ namespace Sai_Animation_Assistant_2.Tests
         [Fact]
         public void StartPlaysAtTheFpsInTheBoxAndStopStops()
         {
-            Ui.Run(Ui.Frames("1.png", "2.png", "3.png"), f =>
+            string dir = Ui.Frames("1.png", "2.png", "3.png");
+            bool check = Control.CheckForIllegalCrossThreadCalls;
+            Control.CheckForIllegalCrossThreadCalls = true;
+            try
+            {
+            Ui.Run(dir, f =>
             {
                 Animation anim = Ui.Get<Animation>(f, "muhAnimation");
                 ToolStripButton startStop = Ui.Get<ToolStripButton>(f, "ButtonStartStop");
@@ -83,10 +88,12 @@ namespace Sai_Animation_Assistant_2.Tests
                 Assert.Equal("Stop", startStop.Text);
                 Assert.False(Ui.Get<ToolStripTextBox>(f, "TextBoxFileExt").Enabled);
                 var shown = new HashSet<string>();
-                Ui.Wait(() => { shown.Add(Ui.Label(f)); return false; }, 600);
+                var colours = new HashSet<System.Drawing.Color>();
+                Ui.Wait(() => { shown.Add(Ui.Label(f)); colours.Add(Ui.Shown(f)); return false; }, 600);
                 int played = anim.currentFrame;
                 Assert.InRange(played, 4, 14);
                 Assert.Superset(new HashSet<string> { "1.png", "2.png", "3.png" }, shown);
+                Assert.Equal(3, colours.Count);
 
                 Ui.Call(f, "toolStripButton2_Click");
                 Assert.True(Ui.Wait(() => startStop.Text == "Start"));
@@ -94,7 +101,33 @@ namespace Sai_Animation_Assistant_2.Tests
                 Ui.Wait(() => false, 300);
                 Assert.Equal(played, anim.currentFrame);
                 Assert.True(Ui.Get<ToolStripTextBox>(f, "TextBoxFileExt").Enabled);
+
+                // Playback that ends by itself, when a refresh finds no frames, starts again.
+                Ui.Call(f, "toolStripButton2_Click");
+                string away = Ui.Frames();
+                foreach (string frame in Directory.GetFiles(dir))
+                    File.Move(frame, Path.Combine(away, Path.GetFileName(frame)));
+                Ui.AnswerMessage();
+                Ui.Call(f, "toolStripButton2_Click_1");
+                Assert.True(Ui.Wait(() => startStop.Text == "Start"));
+                foreach (string frame in Directory.GetFiles(away))
+                    File.Move(frame, Path.Combine(dir, Path.GetFileName(frame)));
+                Ui.Call(f, "toolStripButton2_Click_1");
+                Ui.Call(f, "toolStripButton2_Click");
+                Assert.Equal("Stop", startStop.Text);
+                Assert.True(Ui.Wait(() => anim.currentFrame > 0));
+
+                // Auto refresh reloads the folder on every frame while playing.
+                Ui.Call(f, "toolStripButtonAutoRefresh_Click");
+                File.Delete(Path.Combine(dir, "3.png"));
+                Assert.True(Ui.Wait(() => anim.frameCount == 2));
+                Assert.False(Ui.Wait(() => startStop.Text == "Start", 300));
             });
+            }
+            finally
+            {
+                Control.CheckForIllegalCrossThreadCalls = check;
+            }
         }
 
         [Fact]
