@@ -139,7 +139,8 @@ namespace Sai_Animation_Assistant_2
                 foreach (String name in frameLocations)
                 {
                     if (name != null)
-                        tempFrames.Add(new Bitmap(Image.FromFile(name)));
+                        using (Image im = Image.FromFile(name))
+                            tempFrames.Add(new Bitmap(im));
                     else
                         System.Console.WriteLine("MANIMOOOOON!");
                 }
@@ -150,8 +151,11 @@ namespace Sai_Animation_Assistant_2
 
             public Bitmap getBitmap(int i)
             {
-                Bitmap bmp = new Bitmap(Image.FromFile(frameLocations.ElementAt(i)));
-                return bmp;
+                using (Image im = Image.FromFile(frameLocations.ElementAt(i)))
+                {
+                    Bitmap bmp = new Bitmap(im);
+                    return bmp;
+                }
             }
 
             /// <summary>

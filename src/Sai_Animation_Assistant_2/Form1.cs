@@ -126,18 +126,19 @@ namespace Sai_Animation_Assistant_2
         /// </summary>
         private String getDirectory()
         {
-            FolderBrowserDialog directoryFinder = new FolderBrowserDialog();
-
-            DialogResult result = directoryFinder.ShowDialog();
-
-            if (result == DialogResult.OK)
+            using (FolderBrowserDialog directoryFinder = new FolderBrowserDialog())
             {
-                return directoryFinder.SelectedPath;
+                DialogResult result = directoryFinder.ShowDialog();
 
-            }
-            else
-            {
-                MessageBox.Show("Invalid directory!");
+                if (result == DialogResult.OK)
+                {
+                    return directoryFinder.SelectedPath;
+
+                }
+                else
+                {
+                    MessageBox.Show("Invalid directory!");
+                }
             }
 
             return null;
@@ -323,7 +324,9 @@ namespace Sai_Animation_Assistant_2
                 Stream sti = asm.GetManifestResourceStream("Sai_Animation_Assistant_2.Resources.Start.png");
                 Bitmap btmp = new Bitmap(sti);
 
+                Image old = ButtonStartStop.Image;
                 ButtonStartStop.Image = btmp;
+                old.Dispose();
                 ButtonStartStop.Text = "Start";
                 TextBoxFileExt.Enabled = true;
             }
@@ -333,7 +336,9 @@ namespace Sai_Animation_Assistant_2
                 Stream sti = asm.GetManifestResourceStream("Sai_Animation_Assistant_2.Resources.Stop.png");
                 Bitmap btmp = new Bitmap(sti);
 
+                Image old = ButtonStartStop.Image;
                 ButtonStartStop.Image = btmp;
+                old.Dispose();
                 ButtonStartStop.Text = "Stop";
                 TextBoxFileExt.Enabled = false;
             }

@@ -81,7 +81,9 @@ namespace Sai_Animation_Assistant_2
 
             foreach (Bitmap bmp in animm.getAllBitmaps())
             {
-                enc.AddFrame(resizeMe(bmp, w, h));
+                using (bmp)
+                using (Bitmap resized = resizeMe(bmp, w, h))
+                    enc.AddFrame(resized);
             }
             enc.Finish();
 
