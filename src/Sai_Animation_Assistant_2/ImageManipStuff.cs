@@ -91,12 +91,15 @@ namespace Sai_Animation_Assistant_2
         } 
 
         /// <summary>
-        /// Runs on the UI thread after encoding ends and closes the progress panel.
+        /// Runs on the UI thread after encoding ends and closes the progress panel, then shows the
+        /// error if encoding failed.
         /// </summary>
         private void bgwF(Object sender, RunWorkerCompletedEventArgs e)
         {
             Debug.WriteLine("fg");
             plsw8.Close();
+            if (e.Error != null)
+                MessageBox.Show(e.Error.Message);
         }
 
         /// <summary>

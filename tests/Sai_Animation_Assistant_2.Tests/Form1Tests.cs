@@ -218,6 +218,13 @@ namespace Sai_Animation_Assistant_2.Tests
                 Assert.False(Export(f, "exportGifToolStripMenuItem_Click", "Cancel"));
                 Assert.Empty(Directory.GetFiles(dir, "*.gif"));
 
+                Func<string> message = Ui.AnswerMessage();
+                Ui.Answer("ExportOptions", o => { Ui.Get<TextBox>(o, "textBoxQuality").Text = "x"; Ui.Press(o, "OK"); });
+                Ui.Call(f, "exportGifToolStripMenuItem_Click");
+                Assert.True(Ui.Wait(() => message() != null));
+                Assert.Contains("format", message());
+                Assert.Empty(Directory.GetFiles(dir, "*.gif"));
+
                 Assert.True(Export(f, "exportGifToolStripMenuItem_Click", "OK"));
             });
             AssertGif(Path.Combine(dir, "animation.gif"), 3, 25);
