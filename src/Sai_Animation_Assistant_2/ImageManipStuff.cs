@@ -33,7 +33,7 @@ namespace Sai_Animation_Assistant_2
 
         public Image getReleasedImageIfNew(string directoryPath, string modTime)
         {
-            if (!System.IO.Directory.GetLastWriteTime(directoryPath).Equals(modTime))
+            if (!System.IO.Directory.GetLastWriteTime(directoryPath).ToString().Equals(modTime))
             {
                 using (Image im = Image.FromFile(directoryPath))
                 {

@@ -245,6 +245,16 @@ namespace Sai_Animation_Assistant_2.Tests
         }
 
         [Fact]
+        public void ReleasedImageIfNewIsNullForAnUnchangedTime()
+        {
+            string file = Path.Combine(Ui.Frames("1.png"), "1.png");
+            ImageManipStuff manips = new ImageManipStuff();
+            Assert.Null(manips.getReleasedImageIfNew(file, File.GetLastWriteTime(file).ToString()));
+            using (System.Drawing.Image im = manips.getReleasedImageIfNew(file, File.GetLastWriteTime(file).AddDays(-1).ToString()))
+                Assert.Equal(Ui.Colour("1.png"), ((System.Drawing.Bitmap)im).GetPixel(0, 0));
+        }
+
+        [Fact]
         public void HelpShowsHowFramesAreSorted()
         {
             Ui.Run(Ui.Frames("1.png"), f =>
