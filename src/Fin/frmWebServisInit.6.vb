@@ -60,7 +60,7 @@ Partial Public Class frmWebServisInit
         Passwd = KorisniciDR("Password")            ' dodijeli var. passwd. iz Korisnika
         If IsDBNull(Passwd) Then Passwd = ""        'sprjecavanje nepostojeceg passworda u korisniku
         '## DEKLARACIJE KORISNICKIH VRIJEDNOSTI ####################################
-        If tPassword <> Passwd Then
+        If StrComp(tPassword, Passwd, CompareMethod.Binary) <> 0 Then
           Rezultat = "Pogrešna lozinka."
           MsgBox(Rezultat)
           KorisnikPostoji = False

@@ -90,6 +90,32 @@ Public Class WebServisInitTests
     End Sub
 
     <Fact>
+    Public Sub TheLoginTestRefusesAPasswordInOtherLetters()
+        UzNovuPostavu(
+            Sub()
+                Using poruke As New Poruke, frm As New frmWebServisInit
+                    frm.Show()
+                    ' The cloud's users, as Load would read them.
+                    Dim korisnici As New DataTable("Korisnici")
+                    korisnici.Columns.Add("LoginID")
+                    korisnici.Columns.Add("Password")
+                    korisnici.Rows.Add("ana", "Tajna")
+                    Dim dv As New DataView(korisnici)
+                    Dim polje = Function(ime As String) GetType(frmWebServisInit).GetField(ime, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                    polje("KorisniciDV").SetValue(frm, dv)
+                    polje("KorisniciCM").SetValue(frm, frm.BindingContext(dv))
+                    frm.rbtInternetSQL.PerformClick()
+                    frm.rbtKorisnik.PerformClick()
+                    frm.txtSQLLoginID.Text = "ana"
+                    frm.txtSQLPassword.Text = "tajna"
+                    poruke.Tekstovi.Clear()
+                    Klikni(frm, "Button1_Click")
+                    Assert.Equal({"Pogrešna lozinka."}, poruke.Tekstovi)
+                End Using
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ReadsTheModulesWebServiceSettings()
         ZDekl.TMODUL = 1
         Try
