@@ -169,6 +169,7 @@ Partial Public Class frmWebServisInit
 
                 lblEmail.Text = SQLEmail
                 lblDemoPrefiks.Text = SQLPrefiks + "  " + RPrefiks
+                tUkVelicina = UkVelicina()
                 lblProstor.Text = tUkVelicina.ToString & " MB"
                 lblMaxProstor.Text = WMaxProstor.ToString & " MB"
                 ' The labels above already show the raw values; here non-numeric ones become 0 so
@@ -184,7 +185,6 @@ Partial Public Class frmWebServisInit
                     rbtKorisnik.Checked = True
                     Button1.Enabled = True
                 End If
-                tUkVelicina = UkVelicina()
                 tRepet = True
             Else
                 Dim tm As Object = "Prefiks " + tprefiks + " nije pronađen u našoj bazi."

@@ -250,6 +250,7 @@ Partial Public Class frmWebServisInit
     dtServerDateTime = cmd.ExecuteScalar
     tnow = dtServerDateTime
     lblDate.Text = "Danas: " + Format(dtServerDateTime, "dd.MM.yyyy")
+    cnn.Close()
   End Sub
 
   Function UkVelicina()
@@ -284,6 +285,8 @@ Partial Public Class frmWebServisInit
         End If
         Db += 1
       End While
+      dReader.Close()
+      Conn.Close()
       Return vel
     Catch ex As Exception
       MessageBox.Show(ex.Message)
