@@ -48,7 +48,7 @@ Public Class frmIPAdrese
             ' city belong to that address.
             vsAdr = vsAdr + ip2
             vsAdr = vsAdr + "?access_key=YOUR_IPAPI_ACCESS_KEY"
-            vsIP = System.Text.Encoding.ASCII.GetString(Client.DownloadData(vsAdr))
+            vsIP = System.Text.Encoding.UTF8.GetString(Client.DownloadData(vsAdr))
             ' Label1 is hidden at design time, so the raw geolocation reply stored here is not
             ' visible to the user.
             Label1.Text = vsIP
@@ -141,9 +141,10 @@ Public Class frmIPAdrese
                 Console.WriteLine(ControlChars.NewLine)
             Next i
         Catch exc As Exception
-            ' A resolution failure goes only to the console, so TextBox3 keeps whatever text it
-            ' had before.
+            ' A resolution failure also clears TextBox3 and is shown to the user.
             Console.WriteLine("[DoResolve] Exception: " & exc.ToString())
+            TextBox3.Text = ""
+            MessageBox.Show(exc.Message)
         End Try
     End Sub
     ''' <summary>
@@ -221,6 +222,7 @@ Public Class frmIPAdrese
         client.Connect("www.microsoft.com", 80)
         ep = client.Client.RemoteEndPoint
         MsgBox(ep.Address.ToString() & "  " & ep.Port.ToString)
+        client.Close()
     End Function
 
     ''' <summary>

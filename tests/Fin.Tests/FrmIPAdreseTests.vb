@@ -21,7 +21,7 @@ Public Class FrmIPAdreseTests
     <Fact>
     Public Sub Button1ShowsTheAddressTheServiceSawAndItsCountryAndCityFromTheTable()
         Dim tablica = Path.GetTempFileName()
-        File.WriteAllText(tablica, "10.0.0.0,10.255.255.255,Slovenia,Ljubljana" & vbLf & "127.0.0.0,127.255.255.255,Croatia,Zagreb" & vbLf)
+        File.WriteAllText(tablica, "10.0.0.0,10.255.255.255,Slovenia,Ljubljana" & vbLf & "127.0.0.0,127.255.255.255,Croatia,Čakovec" & vbLf)
         ' The stand-in on a free loopback port; its thread ends with the test run.
         Dim slusac As New TcpListener(IPAddress.Loopback, 0)
         slusac.Start()
@@ -37,7 +37,7 @@ Public Class FrmIPAdreseTests
                 Assert.Equal("127.0.0.1", frm.TextBox1.Text)
                 Assert.True(frm.pnlIP.Visible)
                 Assert.Equal("Croatia", frm.txtCountry.Text)
-                Assert.Equal("Zagreb", frm.txtCity.Text)
+                Assert.Equal("Čakovec", frm.txtCity.Text)
             End Using
         Finally
             WebRequest.DefaultWebProxy = prije
