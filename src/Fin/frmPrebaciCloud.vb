@@ -123,7 +123,7 @@ Public Class frmPrebaciCloud
         Dim BrojBaza = 0
         Do While TvorniReader.Read()
             Dim TImeBaze = TvorniReader.GetString(0)
-            If TImeBaze = "AdInit" Or TImeBaze = "AdInitZ" Or TImeBaze = "AdPomoc" Or TImeBaze = "model" Or TImeBaze = "msdb" Or TImeBaze = "master" Then
+            If TImeBaze = "AdInit" Or TImeBaze = "AdInitZ" Or TImeBaze = "AdPomoc" Or TImeBaze = "model" Or TImeBaze = "msdb" Or TImeBaze = "master" Or TImeBaze = "tempdb" Then
             Else
                 BrojBaza = BrojBaza + 1
             End If
@@ -187,7 +187,6 @@ Public Class frmPrebaciCloud
         Do While TReader.Read()
             Dim ImeBaze = TReader.GetString(0)
             Dim Velicina = VelicinaLokBaze(ImeBaze)
-            uk = uk + Velicina
             Dim ImeBazeCl
             Dim PostojiNaCloudu
             Dim VelicinaMB
@@ -199,8 +198,9 @@ Public Class frmPrebaciCloud
             Else
                 PostojiNaCloudu = "X"
             End If
-            If ImeBaze = "AdInit" Or ImeBaze = "AdInitZ" Or ImeBaze = "AdPomoc" Or ImeBaze = "model" Or ImeBaze = "msdb" Or ImeBaze = "master" Then
+            If ImeBaze = "AdInit" Or ImeBaze = "AdInitZ" Or ImeBaze = "AdPomoc" Or ImeBaze = "model" Or ImeBaze = "msdb" Or ImeBaze = "master" Or ImeBaze = "tempdb" Then
             Else
+                uk = uk + Velicina
                 dtFirme.Rows.Add(k, ImeBaze, "", "", "", VelicinaMB, PostojiNaCloudu.ToString, "0")
                 lblProgres.Text = k.ToString & "/" & BrojBaza.ToString
                 lblProgres.Refresh()
@@ -227,7 +227,7 @@ Public Class frmPrebaciCloud
             SQLKonekcString = "Server=" & Servername & "; DataBase=" & "" & ";Integrated Security=SSPI"
 
             Dim SQLVelicinaBaze
-            SQLVelicinaBaze = "SELECT (size*8)/1024 SizeMB"
+            SQLVelicinaBaze = "SELECT SUM(size*8)/1024 SizeMB"
             SQLVelicinaBaze = SQLVelicinaBaze & " FROM sys.master_files"
             SQLVelicinaBaze = SQLVelicinaBaze & " WHERE DB_NAME(database_id) = @ImeBaze"
 
@@ -482,7 +482,7 @@ Public Class frmPrebaciCloud
             lblModul.Text = "Putni nalozi"
             lblGodina.Text = Microsoft.VisualBasic.Right(ImeBaze, 4)
             SkDesno = Microsoft.VisualBasic.Left(ImeBaze, Len(ImeBaze) - 5)
-            SkraceniNaziv = Microsoft.VisualBasic.Right(SkDesno, Len(SkDesno) - 5)
+            SkraceniNaziv = Microsoft.VisualBasic.Right(SkDesno, Len(SkDesno) - 4)
             lblFirma.Text = SkraceniNaziv
             lblTip.Text = ""
         ElseIf Microsoft.VisualBasic.Left(ImeBaze, 7) = "UraIraZ" Then
@@ -667,11 +667,11 @@ Public Class frmPrebaciCloud
             End If
             Dim VelicinaRedaL = 0
 
-            PREKO_WEB_SERVISA = slPREKO_WEB_SERVISA
-            IP_webservisa = slIP_webservisa
-
         Catch ex As Exception
             MessageBox.Show(ex.Message)
+        Finally
+            PREKO_WEB_SERVISA = slPREKO_WEB_SERVISA
+            IP_webservisa = slIP_webservisa
         End Try
 
     End Sub
@@ -769,19 +769,19 @@ Public Class frmPrebaciCloud
             lblProgres.Text = ""
             lblStatus.Text = "Prebacivanje završeno."
             lblStatus.Refresh()
-            PREKO_WEB_SERVISA = slPREKO_WEB_SERVISA
-            IP_webservisa = slIP_webservisa
 
         Catch ex As Exception
             MessageBox.Show(ex.Message)
+        Finally
+            PREKO_WEB_SERVISA = slPREKO_WEB_SERVISA
+            IP_webservisa = slIP_webservisa
         End Try
     End Sub
 
     Public Sub PrebaciBazuNaCloud(ByVal TImeBaze)
         Try
             PREBACENA = False
-            PrebaciBazuBck(TImeBaze, PrebDir & "\" & TImeBaze)
-            RestaurirajNaCloud("c:/tmp/Cloud/" & RPrefiks & "/" & GImefajla, PrefiksBaza & TImeBaze)
+            If PrebaciBazuBck(TImeBaze, PrebDir & "\" & TImeBaze) Then RestaurirajNaCloud("c:/tmp/Cloud/" & RPrefiks & "/" & GImefajla, PrefiksBaza & TImeBaze)
 
         Catch ex As Exception
             MessageBox.Show(ex.Message)
@@ -840,17 +840,20 @@ Public Class frmPrebaciCloud
             SQLLog = "BACKUP DATABASE [" & Replace(TImeBaze, "]", "]]") & "] TO DISK= '" & Replace(ImeBezTo_fajla, "'", "''") & "' WITH INIT"
             If Not DAcc.obaviSQLkomanduLok(SQLLog, Poruka) = 5 Then
                 MsgBox("Na mogu kopirati " & TImeBaze)
+                Return False
             End If
             lblStatus.Text = ImeBezTock & " snimljena u C:\NordazaTekBaza"
             lblStatus.Refresh()
             ImeBezTock = PrefiksBaza & ImeBezTock
             GImefajla = ImeBezTock
-            PrekopirajFajlNaServer(ImeBezTo_fajla, ImeBezTock)
+            If Not PrekopirajFajlNaServer(ImeBezTo_fajla, ImeBezTock) Then Return False
             lblStatus.Text = "Fajl " & ImeBezTock & " prekopiran na server."
             lblStatus.Refresh()
+            Return True
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
+        Return False
     End Function
 
     Public Function BazaPostojiNaCloudu(ByVal ImeBaze)
@@ -949,7 +952,7 @@ Public Class frmPrebaciCloud
         End Try
     End Sub
 
-    Public Sub PrekopirajFajlNaServer(ByVal nPnFl, ByVal nFl)
+    Public Function PrekopirajFajlNaServer(ByVal nPnFl, ByVal nFl)
         Try
             Dim User = DeKriptiraj("bfdghu5n}z")
             Dim sif = DeKriptiraj("qqufzz<>")
@@ -1003,11 +1006,12 @@ Public Class frmPrebaciCloud
             lblStatus.Text = "Kopiram " & nFl
             lblStatus.Refresh()
             My.Computer.Network.UploadFile(nPnFl, fInameFajl, User, sif, True, 500, FileIO.UICancelOption.DoNothing)
-
+            Return True
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
-    End Sub
+        Return False
+    End Function
 
     Function DoesFtpDirectoryExist(ByVal dirPath)
         Try
