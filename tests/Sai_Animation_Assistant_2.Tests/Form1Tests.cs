@@ -79,50 +79,50 @@ namespace Sai_Animation_Assistant_2.Tests
             Control.CheckForIllegalCrossThreadCalls = true;
             try
             {
-            Ui.Run(dir, f =>
-            {
-                Animation anim = Ui.Get<Animation>(f, "muhAnimation");
-                ToolStripButton startStop = Ui.Get<ToolStripButton>(f, "ButtonStartStop");
-                Ui.Get<ToolStripTextBox>(f, "textBoxFPS").Text = "20";
-                Ui.Call(f, "toolStripButton2_Click");
-                Assert.Equal("Stop", startStop.Text);
-                Assert.False(Ui.Get<ToolStripTextBox>(f, "TextBoxFileExt").Enabled);
-                var shown = new HashSet<string>();
-                var colours = new HashSet<System.Drawing.Color>();
-                Ui.Wait(() => { shown.Add(Ui.Label(f)); colours.Add(Ui.Shown(f)); return false; }, 600);
-                int played = anim.currentFrame;
-                Assert.InRange(played, 4, 14);
-                Assert.Superset(new HashSet<string> { "1.png", "2.png", "3.png" }, shown);
-                Assert.Equal(3, colours.Count);
+                Ui.Run(dir, f =>
+                {
+                    Animation anim = Ui.Get<Animation>(f, "muhAnimation");
+                    ToolStripButton startStop = Ui.Get<ToolStripButton>(f, "ButtonStartStop");
+                    Ui.Get<ToolStripTextBox>(f, "textBoxFPS").Text = "20";
+                    Ui.Call(f, "toolStripButton2_Click");
+                    Assert.Equal("Stop", startStop.Text);
+                    Assert.False(Ui.Get<ToolStripTextBox>(f, "TextBoxFileExt").Enabled);
+                    var shown = new HashSet<string>();
+                    var colours = new HashSet<System.Drawing.Color>();
+                    Ui.Wait(() => { shown.Add(Ui.Label(f)); colours.Add(Ui.Shown(f)); return false; }, 600);
+                    int played = anim.currentFrame;
+                    Assert.InRange(played, 4, 14);
+                    Assert.Superset(new HashSet<string> { "1.png", "2.png", "3.png" }, shown);
+                    Assert.Equal(3, colours.Count);
 
-                Ui.Call(f, "toolStripButton2_Click");
-                Assert.True(Ui.Wait(() => startStop.Text == "Start"));
-                played = anim.currentFrame;
-                Ui.Wait(() => false, 300);
-                Assert.Equal(played, anim.currentFrame);
-                Assert.True(Ui.Get<ToolStripTextBox>(f, "TextBoxFileExt").Enabled);
+                    Ui.Call(f, "toolStripButton2_Click");
+                    Assert.True(Ui.Wait(() => startStop.Text == "Start"));
+                    played = anim.currentFrame;
+                    Ui.Wait(() => false, 300);
+                    Assert.Equal(played, anim.currentFrame);
+                    Assert.True(Ui.Get<ToolStripTextBox>(f, "TextBoxFileExt").Enabled);
 
-                // Playback that ends by itself, when a refresh finds no frames, starts again.
-                Ui.Call(f, "toolStripButton2_Click");
-                string away = Ui.Frames();
-                foreach (string frame in Directory.GetFiles(dir))
-                    File.Move(frame, Path.Combine(away, Path.GetFileName(frame)));
-                Ui.AnswerMessage();
-                Ui.Call(f, "toolStripButton2_Click_1");
-                Assert.True(Ui.Wait(() => startStop.Text == "Start"));
-                foreach (string frame in Directory.GetFiles(away))
-                    File.Move(frame, Path.Combine(dir, Path.GetFileName(frame)));
-                Ui.Call(f, "toolStripButton2_Click_1");
-                Ui.Call(f, "toolStripButton2_Click");
-                Assert.Equal("Stop", startStop.Text);
-                Assert.True(Ui.Wait(() => anim.currentFrame > 0));
+                    // Playback that ends by itself, when a refresh finds no frames, starts again.
+                    Ui.Call(f, "toolStripButton2_Click");
+                    string away = Ui.Frames();
+                    foreach (string frame in Directory.GetFiles(dir))
+                        File.Move(frame, Path.Combine(away, Path.GetFileName(frame)));
+                    Ui.AnswerMessage();
+                    Ui.Call(f, "toolStripButton2_Click_1");
+                    Assert.True(Ui.Wait(() => startStop.Text == "Start"));
+                    foreach (string frame in Directory.GetFiles(away))
+                        File.Move(frame, Path.Combine(dir, Path.GetFileName(frame)));
+                    Ui.Call(f, "toolStripButton2_Click_1");
+                    Ui.Call(f, "toolStripButton2_Click");
+                    Assert.Equal("Stop", startStop.Text);
+                    Assert.True(Ui.Wait(() => anim.currentFrame > 0));
 
-                // Auto refresh reloads the folder on every frame while playing.
-                Ui.Call(f, "toolStripButtonAutoRefresh_Click");
-                File.Delete(Path.Combine(dir, "3.png"));
-                Assert.True(Ui.Wait(() => anim.frameCount == 2));
-                Assert.False(Ui.Wait(() => startStop.Text == "Start", 300));
-            });
+                    // Auto refresh reloads the folder on every frame while playing.
+                    Ui.Call(f, "toolStripButtonAutoRefresh_Click");
+                    File.Delete(Path.Combine(dir, "3.png"));
+                    Assert.True(Ui.Wait(() => anim.frameCount == 2));
+                    Assert.False(Ui.Wait(() => startStop.Text == "Start", 300));
+                });
             }
             finally
             {
