@@ -74,7 +74,7 @@ Public Class frmIPAdrese
     ''' The designer gives the text boxes placeholder text, and this clears it before the form
     ''' appears.
     ''' </summary>
-    Private Sub frmOpcije_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmIPAdrese_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         TextBox1.Text = ""
         TextBox2.Text = ""
         TextBox3.Text = ""

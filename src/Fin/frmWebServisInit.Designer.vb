@@ -13,7 +13,7 @@ Partial Class frmWebServisInit
         Me.Label17 = New System.Windows.Forms.Label
         Me.pnlSQL = New System.Windows.Forms.GroupBox
         Me.btnPrebaci = New System.Windows.Forms.Button
-        Me.btmPomoc = New System.Windows.Forms.Button
+        Me.btnPomoc = New System.Windows.Forms.Button
         Me.Label23 = New System.Windows.Forms.Label
         Me.Label22 = New System.Windows.Forms.Label
         Me.Label20 = New System.Windows.Forms.Label
@@ -127,7 +127,7 @@ Partial Class frmWebServisInit
         'pnlSQL
         '
         Me.pnlSQL.Controls.Add(Me.btnPrebaci)
-        Me.pnlSQL.Controls.Add(Me.btmPomoc)
+        Me.pnlSQL.Controls.Add(Me.btnPomoc)
         Me.pnlSQL.Controls.Add(Me.Label23)
         Me.pnlSQL.Controls.Add(Me.Label22)
         Me.pnlSQL.Controls.Add(Me.Label20)
@@ -151,15 +151,15 @@ Partial Class frmWebServisInit
         Me.btnPrebaci.Text = "&Prebaci baze podataka na Cloud"
         Me.btnPrebaci.UseVisualStyleBackColor = True
         '
-        'btmPomoc
+        'btnPomoc
         '
-        Me.btmPomoc.ImeMode = System.Windows.Forms.ImeMode.NoControl
-        Me.btmPomoc.Location = New System.Drawing.Point(223, 137)
-        Me.btmPomoc.Name = "btmPomoc"
-        Me.btmPomoc.Size = New System.Drawing.Size(85, 21)
-        Me.btmPomoc.TabIndex = 177
-        Me.btmPomoc.Text = "&Pomoć"
-        Me.btmPomoc.UseVisualStyleBackColor = True
+        Me.btnPomoc.ImeMode = System.Windows.Forms.ImeMode.NoControl
+        Me.btnPomoc.Location = New System.Drawing.Point(223, 137)
+        Me.btnPomoc.Name = "btnPomoc"
+        Me.btnPomoc.Size = New System.Drawing.Size(85, 21)
+        Me.btnPomoc.TabIndex = 177
+        Me.btnPomoc.Text = "&Pomoć"
+        Me.btnPomoc.UseVisualStyleBackColor = True
         '
         'Label23
         '

@@ -264,23 +264,23 @@ Partial Public Class frmWebServisInit
         Dim base As XmlElement
         ' The settings are read only if a Postava element exists. Otherwise the user sees a
         ' message and every shared field keeps its old value.
-        Dim xero As XmlNode = xmlDoc.SelectSingleNode("//Postava")
-        If Not xero Is Nothing Then
-            If TypeOf xero Is XmlElement Then
-                base = xero
+        Dim cvor As XmlNode = xmlDoc.SelectSingleNode("//Postava")
+        If Not cvor Is Nothing Then
+            If TypeOf cvor Is XmlElement Then
+                base = cvor
             End If
 
             ' Each Stavka is optional, and a missing one leaves its shared field unchanged. The
             ' XmlNode is narrowed to XmlElement implicitly.
-            xero = xmlDoc.SelectSingleNode("//Stavka[@type='IP_webservisa']")
-            If Not xero Is Nothing Then
-                base = xero
+            cvor = xmlDoc.SelectSingleNode("//Stavka[@type='IP_webservisa']")
+            If Not cvor Is Nothing Then
+                base = cvor
                 IP_webservisa = base.InnerText
             End If
 
-            xero = xmlDoc.SelectSingleNode("//Stavka[@type='NacinPristupaWS']")
-            If Not xero Is Nothing Then
-                base = xero
+            cvor = xmlDoc.SelectSingleNode("//Stavka[@type='NacinPristupaWS']")
+            If Not cvor Is Nothing Then
+                base = cvor
                 ' Empty text becomes 0, and Val then parses any leading number: "2" gives 2, "3x"
                 ' gives 3, "abc" gives 0.
                 If base.InnerText = "" Then
@@ -291,15 +291,15 @@ Partial Public Class frmWebServisInit
                 NacinPristupaWS = Val(NacinPristupaWS)
             End If
 
-            xero = xmlDoc.SelectSingleNode("//Stavka[@type='CrdntKorisnIme']")
-            If Not xero Is Nothing Then
-                base = xero
+            cvor = xmlDoc.SelectSingleNode("//Stavka[@type='CrdntKorisnIme']")
+            If Not cvor Is Nothing Then
+                base = cvor
                 CrdntKorisnIme = base.InnerText
             End If
 
-            xero = xmlDoc.SelectSingleNode("//Stavka[@type='CrdntLozinka']")
-            If Not xero Is Nothing Then
-                base = xero
+            cvor = xmlDoc.SelectSingleNode("//Stavka[@type='CrdntLozinka']")
+            If Not cvor Is Nothing Then
+                base = cvor
                 CrdntLozinka = base.InnerText
             End If
         Else

@@ -8,7 +8,7 @@ Partial Class frmWebServisInit
     Friend WithEvents Label17 As System.Windows.Forms.Label
     Friend WithEvents pnlSQL As System.Windows.Forms.GroupBox
     Friend WithEvents btnPrebaci As System.Windows.Forms.Button
-    Friend WithEvents btmPomoc As System.Windows.Forms.Button
+    Friend WithEvents btnPomoc As System.Windows.Forms.Button
     Friend WithEvents Label23 As System.Windows.Forms.Label
     Friend WithEvents Label22 As System.Windows.Forms.Label
     Friend WithEvents Label20 As System.Windows.Forms.Label

@@ -129,7 +129,7 @@ Partial Public Class frmWebServisInit
                         pnlDemo2.Visible = True
                         pnlDemo.Visible = False
                         pnlDemo4.Visible = False
-                        GoTo xyzy
+                        GoTo PoravnajPanele
                     End If
 
                     Dim fpre = NadjiPrefiks(SQLPrefiks)
@@ -165,7 +165,7 @@ Partial Public Class frmWebServisInit
                         Exit Sub
                     End If
 
-xyzy:
+PoravnajPanele:
                     ' The panels are stacked at pnlKorisnik's position, with pnlDemo 50 pixels
                     ' above it, so whichever one is visible shows in the same place.
                     pnlDemo.Top = pnlKorisnik.Top - 50

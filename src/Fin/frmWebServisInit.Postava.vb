@@ -35,8 +35,8 @@ Partial Public Class frmWebServisInit
         xmlDoc.XmlResolver = Nothing
         xmlDoc.Load(PostavaSQLPath)
         Dim Stavka = Function(tip As String) As String
-                         Dim xero As XmlNode = xmlDoc.SelectSingleNode("//Stavka[@type='" & tip & "']")
-                         Return If(xero Is Nothing, "", xero.InnerText)
+                         Dim cvor As XmlNode = xmlDoc.SelectSingleNode("//Stavka[@type='" & tip & "']")
+                         Return If(cvor Is Nothing, "", cvor.InnerText)
                      End Function
         lokalniSQL = Stavka("lokalniSQL")
         demoSQL = Stavka("demoSQL")
