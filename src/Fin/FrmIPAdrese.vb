@@ -112,7 +112,6 @@ Public Class frmIPAdrese
 
     End Sub
     Public Sub IPAddresses(ByVal server As String)
-        Dim ascii As ASCIIEncoding = New ASCIIEncoding()
         Try
             Dim ipEntry As IPHostEntry = Dns.Resolve(server)
 

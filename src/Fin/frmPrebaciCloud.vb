@@ -41,7 +41,6 @@ Public Class frmPrebaciCloud
 
     Private Sub frmPrebaciCloud_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
-            Dim dtFirme As DataTable
 
             If RPrefiks = "" Then
                 PrefiksBaza = "a" & SQLPrefiks & "_"
@@ -55,7 +54,6 @@ Public Class frmPrebaciCloud
 
             Dim nkNaziv
 
-            nkNaziv = "KnjigZ"
             If TImeKrsnk <> "Extol" Then
                 nkNaziv = "KnjigZ"
             Else
@@ -73,7 +71,6 @@ Public Class frmPrebaciCloud
             StrSQLP(1) = "SELECT * FROM Firme"
             ImenaTablica(1) = "Firme"
             dsFirme.Merge(DAcc.XMLDataSetLok(1, StrSQLP, ImenaTablica, nkNaziv, SQLKonekcString))
-            dtFirme = dsFirme.Tables("Firme")
             FirmeDV = New DataView()
             With FirmeDV
                 .Table = dsFirme.Tables("Firme")
@@ -112,12 +109,11 @@ Public Class frmPrebaciCloud
         Dim Servername As String = "(local)"
         TConnStr = "Server=" & Servername & "; Integrated Security=SSPI"
         SQLSvi = "SELECT [name] FROM master.dbo.sysdatabases"
-        Dim SQLDatabases As String = "sp_databases"
 
         Connection_Svi = New SqlConnection(CStr(TConnStr))
 
         Connection_Svi.Open()
-        Dim SQLCmd As New SqlCommand(CStr(SQLSvi), Connection_Svi)
+        Dim SQLCmd As New SqlCommand(SQLSvi, Connection_Svi)
         TvorniReader = SQLCmd.ExecuteReader()
 
         Dim BrojBaza = 0
@@ -134,7 +130,7 @@ Public Class frmPrebaciCloud
         Connection = New SqlConnection(CStr(TConnStr))
 
         Connection.Open()
-        Dim SQLCmdReader As New SqlCommand(CStr(SQLSvi), Connection)
+        Dim SQLCmdReader As New SqlCommand(SQLSvi, Connection)
         Dim TReader As SqlDataReader
 
         TReader = SQLCmdReader.ExecuteReader()
@@ -219,7 +215,6 @@ Public Class frmPrebaciCloud
     End Sub
     Function VelicinaLokBaze(ByVal TImeBaze As String)
         Try
-            Dim BrojBaza As Integer = 0
             LoginID = "sa"
             Dim SQLupit = TImeBaze
             Dim Servername As String = "(local)"
@@ -298,8 +293,6 @@ Public Class frmPrebaciCloud
     Private Sub C1TrueDBGrid2_Change(ByVal sender As Object, ByVal e As System.EventArgs) Handles C1TrueDBGrid2.Change
 
         On Error Resume Next
-        Dim Reda = TBazeDV.Count
-        Dim Row = C1TrueDBGrid2.Row
         Dim Col = C1TrueDBGrid2.Col
         Dim DataFld = C1TrueDBGrid2.Columns.Item(Col).datafield
         Dim gRow As DataRowView
@@ -315,7 +308,6 @@ Public Class frmPrebaciCloud
             Oznaka = gRow("Oznaka")
             Prebacena = gRow("Prebacena")
         End If
-        Dim gje = e.ToString
         If DataFld = "Oznaka" Then
             VelicinaPrebOzna = VelicinaLokBaze(ImeBaze)
 
@@ -348,10 +340,6 @@ Public Class frmPrebaciCloud
 
     Private Sub C1TrueDBGrid2_RowColChange(ByVal sender As Object, ByVal e As C1.Win.C1TrueDBGrid.RowColChangeEventArgs) Handles C1TrueDBGrid2.RowColChange
         On Error Resume Next
-        Dim Reda = TBazeDV.Count
-        Dim Row = C1TrueDBGrid2.Row
-        Dim Col = C1TrueDBGrid2.Col
-        Dim DataFld = C1TrueDBGrid2.Columns.Item(Col).datafield
         Dim gRow As DataRowView
 
         Dim ImeBaze = ""
@@ -665,7 +653,6 @@ Public Class frmPrebaciCloud
                     lblProstor.Refresh()
                 End If
             End If
-            Dim VelicinaRedaL = 0
 
         Catch ex As Exception
             MessageBox.Show(ex.Message)
@@ -818,9 +805,6 @@ Public Class frmPrebaciCloud
                 MsgBox(TPoruka)
                 Exit Function
             End If
-            ' Ime datoteke (bez path)
-            Dim ImeFajla = System.IO.Path.GetFileName(Ime_fajla)
-
 
             ' Path do datoteke (sve bez imena datoteke)
             Dim Path = System.IO.Path.GetDirectoryName(Ime_fajla)
@@ -834,11 +818,10 @@ Public Class frmPrebaciCloud
                 System.IO.File.Delete(Path & "\" & ImeBezTock)
             End If
 
-            Dim Poruka = "Server=(local); DataBase=;Integrated Security=SSPI"
-            Poruka = "Server=(local);Integrated Security=True"
+            Dim SQLKonekcString = "Server=(local);Integrated Security=True"
             Dim SQLLog As String
             SQLLog = "BACKUP DATABASE [" & Replace(TImeBaze, "]", "]]") & "] TO DISK= '" & Replace(ImeBezTo_fajla, "'", "''") & "' WITH INIT"
-            If Not DAcc.obaviSQLkomanduLok(SQLLog, Poruka) = 5 Then
+            If Not DAcc.obaviSQLkomanduLok(SQLLog, SQLKonekcString) = 5 Then
                 MsgBox("Na mogu kopirati " & TImeBaze)
                 Return False
             End If
@@ -871,18 +854,12 @@ Public Class frmPrebaciCloud
     End Function
 
     Private Sub RestaurirajNaCloud(ByVal ImeFajla, ByVal ImeBaze)
-        Dim path As String
         Dim Ime_fajla_bez_path As String
-        Dim ApPath As String
-
-        ApPath = System.AppDomain.CurrentDomain.SetupInformation.ApplicationBase
 
         ' Ispitaj da li je razlicito ime backupa od baze. Ako je razlicito obavjesti korisnika
         '-----------------------------------
         Ime_fajla_bez_path = System.IO.Path.GetFileNameWithoutExtension(ImeFajla)
 
-        ' Path do datoteke - sve bez imena datoteke (vraca Samo). Bitan je originalan path sa strane servera
-        path = System.IO.Path.GetDirectoryName(ImeFajla)
         If Ime_fajla_bez_path <> ImeBaze Then
             MsgBox("Ime baze i backupa moraju biti isti.")
         End If
@@ -918,7 +895,6 @@ Public Class frmPrebaciCloud
             LoginID = "sa"
             Password = Funkcije.DeKriptiraj("nLnw}t_O,s<")
             Dim TConnStr As String
-            TConnStr = "Server=" & ImeServera & "; DataBase=" & "" & ";Integrated Security=SSPI"
             TConnStr = "Server=" & ImeServera & "; DataBase=" & "" & ";User Id=" & LoginID & ";" & "Password=" & Password & ";"
 
             Dim SQLLog As String
@@ -940,7 +916,6 @@ Public Class frmPrebaciCloud
             LoginID = "sa"
             Password = Funkcije.DeKriptiraj("nLnw}t_O,s<")
             Dim TConnStr As String
-            TConnStr = "Server=" & ImeServera & "; DataBase=" & "" & ";Integrated Security=SSPI"
             TConnStr = "Server=" & ImeServera & "; DataBase=" & "" & ";User Id=" & LoginID & ";" & "Password=" & Password & ";"
 
             Dim SQLLog As String

@@ -36,10 +36,10 @@ Partial Public Class frmWebServisInit
                 Dim tporuka, tcode, tprijava
                 tcode = "" : tprijava = ""
 
-                DirectCast(KorisniciCM, CurrencyManager).Position = x
+                KorisniciCM.Position = x
                 Dim rm As DataRowView
                 Dim r As DataRow
-                rm = DirectCast(KorisniciCM, CurrencyManager).Current
+                rm = KorisniciCM.Current
                 r = rm.Row
                 tcode = r("Code")
                 tprijava = DateValue(r("DatumPrijave")).ToShortDateString

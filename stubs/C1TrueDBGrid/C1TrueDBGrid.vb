@@ -1,6 +1,6 @@
 ' Stand-in for the outside grid C1.Win.C1TrueDBGrid, built on DataGridView, with only the members
 ' that frmPrebaciCloud and its designer use: the look settings are kept and otherwise left to
-' DataGridView; SetDataBinding, Columns(name).ValueItems as a check box, Row, Col and the events
+' DataGridView; SetDataBinding, Columns(name).ValueItems as a check box, Col and the events
 ' Change and RowColChange work.
 Imports System.Drawing.Printing
 
@@ -163,12 +163,6 @@ Public Class C1TrueDBGrid
         Me.DataMember = dataMember
         Me.DataSource = dataSource
     End Sub
-
-    Public ReadOnly Property Row As Integer
-        Get
-            Return If(CurrentCell Is Nothing, -1, CurrentCell.RowIndex)
-        End Get
-    End Property
 
     Public ReadOnly Property Col As Integer
         Get
