@@ -18,13 +18,13 @@ namespace Sai_Animation_Assistant_2
             System.ComponentModel.ComponentResourceManager resources = new System.ComponentModel.ComponentResourceManager(typeof(Form1));
             this.toolStrip1 = new System.Windows.Forms.ToolStrip();
             this.toolStripDropDownButton1 = new System.Windows.Forms.ToolStripDropDownButton();
-            this.toolStripMenuItem1 = new System.Windows.Forms.ToolStripMenuItem();
+            this.setSourceFolderToolStripMenuItem = new System.Windows.Forms.ToolStripMenuItem();
             this.exportGifToolStripMenuItem = new System.Windows.Forms.ToolStripMenuItem();
             this.exportGifToToolStripMenuItem = new System.Windows.Forms.ToolStripMenuItem();
             this.reportABugToolStripMenuItem = new System.Windows.Forms.ToolStripMenuItem();
             this.closeToolStripMenuItem = new System.Windows.Forms.ToolStripMenuItem();
             this.toolStripSeparator1 = new System.Windows.Forms.ToolStripSeparator();
-            this.toolStripButton1 = new System.Windows.Forms.ToolStripButton();
+            this.toolStripButtonHelp = new System.Windows.Forms.ToolStripButton();
             this.toolStripSeparator3 = new System.Windows.Forms.ToolStripSeparator();
             this.toolStripLabel1 = new System.Windows.Forms.ToolStripLabel();
             this.textBoxFPS = new System.Windows.Forms.ToolStripTextBox();
@@ -52,7 +52,7 @@ namespace Sai_Animation_Assistant_2
             this.toolStrip1.Items.AddRange(new System.Windows.Forms.ToolStripItem[] {
             this.toolStripDropDownButton1,
             this.toolStripSeparator1,
-            this.toolStripButton1,
+            this.toolStripButtonHelp,
             this.toolStripSeparator3,
             this.toolStripLabel1,
             this.textBoxFPS,
@@ -76,7 +76,7 @@ namespace Sai_Animation_Assistant_2
             // 
             this.toolStripDropDownButton1.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text;
             this.toolStripDropDownButton1.DropDownItems.AddRange(new System.Windows.Forms.ToolStripItem[] {
-            this.toolStripMenuItem1,
+            this.setSourceFolderToolStripMenuItem,
             this.exportGifToolStripMenuItem,
             this.exportGifToToolStripMenuItem,
             this.reportABugToolStripMenuItem,
@@ -87,12 +87,12 @@ namespace Sai_Animation_Assistant_2
             this.toolStripDropDownButton1.Size = new System.Drawing.Size(38, 22);
             this.toolStripDropDownButton1.Text = "File";
             // 
-            // toolStripMenuItem1
+            // setSourceFolderToolStripMenuItem
             // 
-            this.toolStripMenuItem1.Name = "toolStripMenuItem1";
-            this.toolStripMenuItem1.Size = new System.Drawing.Size(165, 22);
-            this.toolStripMenuItem1.Text = "Set Source Folder";
-            this.toolStripMenuItem1.Click += new System.EventHandler(this.toolStripMenuItem1_Click);
+            this.setSourceFolderToolStripMenuItem.Name = "setSourceFolderToolStripMenuItem";
+            this.setSourceFolderToolStripMenuItem.Size = new System.Drawing.Size(165, 22);
+            this.setSourceFolderToolStripMenuItem.Text = "Set Source Folder";
+            this.setSourceFolderToolStripMenuItem.Click += new System.EventHandler(this.setSourceFolderToolStripMenuItem_Click);
             // 
             // exportGifToolStripMenuItem
             // 
@@ -127,15 +127,15 @@ namespace Sai_Animation_Assistant_2
             this.toolStripSeparator1.Name = "toolStripSeparator1";
             this.toolStripSeparator1.Size = new System.Drawing.Size(6, 25);
             // 
-            // toolStripButton1
+            // toolStripButtonHelp
             // 
-            this.toolStripButton1.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text;
-            this.toolStripButton1.Image = ((System.Drawing.Image)(resources.GetObject("toolStripButton1.Image")));
-            this.toolStripButton1.ImageTransparentColor = System.Drawing.Color.Magenta;
-            this.toolStripButton1.Name = "toolStripButton1";
-            this.toolStripButton1.Size = new System.Drawing.Size(36, 22);
-            this.toolStripButton1.Text = "Help";
-            this.toolStripButton1.Click += new System.EventHandler(this.toolStripButton1_Click);
+            this.toolStripButtonHelp.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text;
+            this.toolStripButtonHelp.Image = ((System.Drawing.Image)(resources.GetObject("toolStripButtonHelp.Image")));
+            this.toolStripButtonHelp.ImageTransparentColor = System.Drawing.Color.Magenta;
+            this.toolStripButtonHelp.Name = "toolStripButtonHelp";
+            this.toolStripButtonHelp.Size = new System.Drawing.Size(36, 22);
+            this.toolStripButtonHelp.Text = "Help";
+            this.toolStripButtonHelp.Click += new System.EventHandler(this.toolStripButtonHelp_Click);
             // 
             // toolStripSeparator3
             // 
@@ -154,7 +154,7 @@ namespace Sai_Animation_Assistant_2
             this.textBoxFPS.Name = "textBoxFPS";
             this.textBoxFPS.Size = new System.Drawing.Size(25, 25);
             this.textBoxFPS.Text = "1";
-            this.textBoxFPS.TextChanged += new System.EventHandler(this.toolStripTextBox1_TextChanged);
+            this.textBoxFPS.TextChanged += new System.EventHandler(this.textBoxFPS_TextChanged);
             // 
             // toolStripSeparator4
             // 
@@ -170,7 +170,7 @@ namespace Sai_Animation_Assistant_2
             this.ButtonStartStop.Size = new System.Drawing.Size(23, 22);
             this.ButtonStartStop.Tag = "0";
             this.ButtonStartStop.Text = "Start";
-            this.ButtonStartStop.Click += new System.EventHandler(this.toolStripButton2_Click);
+            this.ButtonStartStop.Click += new System.EventHandler(this.ButtonStartStop_Click);
             // 
             // toolStripSeparator5
             // 
@@ -224,7 +224,7 @@ namespace Sai_Animation_Assistant_2
             this.toolStripButtonRefresh.Name = "toolStripButtonRefresh";
             this.toolStripButtonRefresh.Size = new System.Drawing.Size(23, 22);
             this.toolStripButtonRefresh.Text = "Refresh";
-            this.toolStripButtonRefresh.Click += new System.EventHandler(this.toolStripButton2_Click_1);
+            this.toolStripButtonRefresh.Click += new System.EventHandler(this.toolStripButtonRefresh_Click);
             // 
             // toolStripButtonAutoRefresh
             // 
@@ -293,11 +293,11 @@ namespace Sai_Animation_Assistant_2
 
         private System.Windows.Forms.ToolStrip toolStrip1;
         private System.Windows.Forms.ToolStripDropDownButton toolStripDropDownButton1;
-        private System.Windows.Forms.ToolStripMenuItem toolStripMenuItem1;
+        private System.Windows.Forms.ToolStripMenuItem setSourceFolderToolStripMenuItem;
         private System.Windows.Forms.ToolStripMenuItem exportGifToolStripMenuItem;
         private System.Windows.Forms.ToolStripMenuItem closeToolStripMenuItem;
         private System.Windows.Forms.ToolStripSeparator toolStripSeparator1;
-        private System.Windows.Forms.ToolStripButton toolStripButton1;
+        private System.Windows.Forms.ToolStripButton toolStripButtonHelp;
         private System.Windows.Forms.ToolStripSeparator toolStripSeparator3;
         private System.Windows.Forms.ToolStripLabel toolStripLabel1;
         private System.Windows.Forms.ToolStripTextBox textBoxFPS;

@@ -105,7 +105,7 @@ namespace Sai_Animation_Assistant_2
         }
 
 
-        private void toolStripMenuItem1_Click(object sender, EventArgs e)
+        private void setSourceFolderToolStripMenuItem_Click(object sender, EventArgs e)
         {
             String trying = getDirectory();
 
@@ -280,7 +280,7 @@ namespace Sai_Animation_Assistant_2
 
 
 
-        private void toolStripButton2_Click(object sender, EventArgs e)
+        private void ButtonStartStop_Click(object sender, EventArgs e)
         {
             // Tag "0" means stopped and "1" playing, and the designer starts it at "0". The cast
             // makes this a reference comparison, which matches because identical string literals
@@ -362,7 +362,7 @@ namespace Sai_Animation_Assistant_2
         /// Any non-positive or unparseable entry, including an empty box while typing, resets the
         /// text to "1". That change raises this handler again, which then sets frameRate to 1.
         /// </summary>
-        private void toolStripTextBox1_TextChanged(object sender, EventArgs e)
+        private void textBoxFPS_TextChanged(object sender, EventArgs e)
         {
             
             double frameRateTemp = (double) verifyDouble(textBoxFPS.Text);
@@ -390,7 +390,7 @@ namespace Sai_Animation_Assistant_2
             }
         }
 
-        private void toolStripButton2_Click_1(object sender, EventArgs e)
+        private void toolStripButtonRefresh_Click(object sender, EventArgs e)
         {
             refreshAnimation();
         }
@@ -418,7 +418,7 @@ namespace Sai_Animation_Assistant_2
                 );
         }
 
-        private void toolStripButton1_Click(object sender, EventArgs e)
+        private void toolStripButtonHelp_Click(object sender, EventArgs e)
         {
             MessageBox.Show("-This program is designed to play back individual ('frame') image files which have been exported from Sai into a specified folder.\n-Frames are sorted by numerical weight, then alphabetical.  Title your image files 1.png, 2.png, 3.png... n.png.\n-The program loads all frames in its local folder on load.  A different folder can be selected from the File menu.\n-From the File menu, you can specify the animation folder, export the current .gif or report an issue to me.\n-Huge .gifs will take a while to export.\n-FPS can be controlled from the FPS box, it can be changed while the preview is playing.\n-Play, step forward and step backward are self explanitory.  You can step while playing a preview.\n-Filetype defaults to .png's but you can use any standard image type.\n-Refresh re-loads the animation from the currently selected folder.  Animations can be refreshed while the preview is playing.\n-Possibly designed by maybe Doodler\n-Note me if you find a bug");
         }

@@ -84,7 +84,7 @@ namespace Sai_Animation_Assistant_2.Tests
                     Animation anim = Ui.Get<Animation>(f, "muhAnimation");
                     ToolStripButton startStop = Ui.Get<ToolStripButton>(f, "ButtonStartStop");
                     Ui.Get<ToolStripTextBox>(f, "textBoxFPS").Text = "20";
-                    Ui.Call(f, "toolStripButton2_Click");
+                    Ui.Call(f, "ButtonStartStop_Click");
                     Assert.Equal("Stop", startStop.Text);
                     Assert.False(Ui.Get<ToolStripTextBox>(f, "TextBoxFileExt").Enabled);
                     var shown = new HashSet<string>();
@@ -95,7 +95,7 @@ namespace Sai_Animation_Assistant_2.Tests
                     Assert.Superset(new HashSet<string> { "1.png", "2.png", "3.png" }, shown);
                     Assert.Equal(3, colours.Count);
 
-                    Ui.Call(f, "toolStripButton2_Click");
+                    Ui.Call(f, "ButtonStartStop_Click");
                     Assert.True(Ui.Wait(() => startStop.Text == "Start"));
                     played = anim.currentFrame;
                     Ui.Wait(() => false, 300);
@@ -103,17 +103,17 @@ namespace Sai_Animation_Assistant_2.Tests
                     Assert.True(Ui.Get<ToolStripTextBox>(f, "TextBoxFileExt").Enabled);
 
                     // Playback that ends by itself, when a refresh finds no frames, starts again.
-                    Ui.Call(f, "toolStripButton2_Click");
+                    Ui.Call(f, "ButtonStartStop_Click");
                     string away = Ui.Frames();
                     foreach (string frame in Directory.GetFiles(dir))
                         File.Move(frame, Path.Combine(away, Path.GetFileName(frame)));
                     Ui.AnswerMessage();
-                    Ui.Call(f, "toolStripButton2_Click_1");
+                    Ui.Call(f, "toolStripButtonRefresh_Click");
                     Assert.True(Ui.Wait(() => startStop.Text == "Start"));
                     foreach (string frame in Directory.GetFiles(away))
                         File.Move(frame, Path.Combine(dir, Path.GetFileName(frame)));
-                    Ui.Call(f, "toolStripButton2_Click_1");
-                    Ui.Call(f, "toolStripButton2_Click");
+                    Ui.Call(f, "toolStripButtonRefresh_Click");
+                    Ui.Call(f, "ButtonStartStop_Click");
                     Assert.Equal("Stop", startStop.Text);
                     Assert.True(Ui.Wait(() => anim.currentFrame > 0));
 
@@ -137,7 +137,7 @@ namespace Sai_Animation_Assistant_2.Tests
             {
                 ToolStripTextBox ext = Ui.Get<ToolStripTextBox>(f, "TextBoxFileExt");
                 ext.Text = " .bmp,";
-                Ui.Call(f, "toolStripButton2_Click_1");
+                Ui.Call(f, "toolStripButtonRefresh_Click");
                 Assert.Equal("bmp", ext.Text);
                 Assert.Equal(2, Ui.Get<Animation>(f, "muhAnimation").frameCount);
                 Assert.Equal("1.bmp", Ui.Label(f));
@@ -145,7 +145,7 @@ namespace Sai_Animation_Assistant_2.Tests
 
                 ext.Text = ".gif";
                 Func<string> message = Ui.AnswerMessage();
-                Ui.Call(f, "toolStripButton2_Click_1");
+                Ui.Call(f, "toolStripButtonRefresh_Click");
                 Assert.StartsWith("No image files with the '.gif' extension found in", message());
                 Assert.Equal("Animation could not be loaded", Ui.Label(f));
                 Assert.False(Ui.Get<ToolStripButton>(f, "ButtonProgress").Enabled);
@@ -163,25 +163,25 @@ namespace Sai_Animation_Assistant_2.Tests
             Ui.Run(Ui.Frames("1.png", "2.png", "3.png"), f =>
             {
                 Ui.AnswerFolder(other);
-                Ui.Call(f, "toolStripMenuItem1_Click");
+                Ui.Call(f, "setSourceFolderToolStripMenuItem_Click");
                 Assert.Equal(2, Ui.Get<Animation>(f, "muhAnimation").frameCount);
                 Assert.Equal("4.png", Ui.Label(f));
                 Assert.Equal(Ui.Colour("4.png"), Ui.Shown(f));
 
                 Ui.AnswerFolder(null);
                 Func<string> message = Ui.AnswerMessage();
-                Ui.Call(f, "toolStripMenuItem1_Click");
+                Ui.Call(f, "setSourceFolderToolStripMenuItem_Click");
                 Assert.Equal("Invalid directory!", message());
                 Assert.Equal(2, Ui.Get<Animation>(f, "muhAnimation").frameCount);
 
                 Ui.AnswerFolder(Ui.Frames());
                 message = Ui.AnswerMessage();
-                Ui.Call(f, "toolStripMenuItem1_Click");
+                Ui.Call(f, "setSourceFolderToolStripMenuItem_Click");
                 Assert.StartsWith("No image files with the '.png' extension found in", message());
                 Assert.Equal(0, Ui.Get<Animation>(f, "muhAnimation").frameCount);
                 Assert.Null(Ui.Get<PictureBox>(f, "pictureBoxMain").Image);
                 Ui.AnswerFolder(other);
-                Ui.Call(f, "toolStripMenuItem1_Click");
+                Ui.Call(f, "setSourceFolderToolStripMenuItem_Click");
                 Assert.Equal(Ui.Colour("4.png"), Ui.Shown(f));
             });
         }
@@ -260,7 +260,7 @@ namespace Sai_Animation_Assistant_2.Tests
             Ui.Run(Ui.Frames("1.png"), f =>
             {
                 Func<string> message = Ui.AnswerMessage();
-                Ui.Call(f, "toolStripButton1_Click");
+                Ui.Call(f, "toolStripButtonHelp_Click");
                 Assert.Contains("Frames are sorted by numerical weight, then alphabetical.", message());
             });
         }
