@@ -153,8 +153,7 @@ namespace Sai_Animation_Assistant_2
             {
                 using (Image im = Image.FromFile(frameLocations.ElementAt(i)))
                 {
-                    Bitmap bmp = new Bitmap(im);
-                    return bmp;
+                    return new Bitmap(im);
                 }
             }
 
@@ -164,8 +163,8 @@ namespace Sai_Animation_Assistant_2
             /// </summary>
             public void release()
             {
-                foreach (Image mee in frames)
-                    mee.Dispose();
+                foreach (Image frame in frames)
+                    frame.Dispose();
                 frames.Clear();
             }
 

@@ -13,7 +13,6 @@ namespace Sai_Animation_Assistant_2
 {
     public partial class Form1 : Form
     {
-        ImageManipStuff muhImageManipStuff = new ImageManipStuff();
         Animation muhAnimation = new Animation();
         ImageManipStuff muhImageManips = new ImageManipStuff();
         BackgroundWorker theBGW = new BackgroundWorker();
@@ -107,11 +106,11 @@ namespace Sai_Animation_Assistant_2
 
         private void setSourceFolderToolStripMenuItem_Click(object sender, EventArgs e)
         {
-            String trying = getDirectory();
+            String directory = getDirectory();
 
-            if (trying != null)
+            if (directory != null)
             {
-                sourceDirectory = trying;
+                sourceDirectory = directory;
                 refreshAnimation();
                 
                 if(muhAnimation.frameCount>0)
@@ -188,7 +187,7 @@ namespace Sai_Animation_Assistant_2
             }
             else
             {
-                DialogResult dr = MessageBox.Show("No image files with the '."+TextBoxFileExt.Text+"' extension found in " + sourceDirectory);
+                MessageBox.Show("No image files with the '."+TextBoxFileExt.Text+"' extension found in " + sourceDirectory);
                 disableAnim();
                 // The picture box is cleared before release() disposes the images it may still be
                 // showing.
@@ -206,11 +205,10 @@ namespace Sai_Animation_Assistant_2
         /// <summary>
         /// Runs on the worker thread. Each pass advances one frame, then sleeps 1000/frameRate ms,
         /// so 4 FPS gives 250 ms. The refresh and the picture are invoked on the UI thread. An
-        /// exception is counted and logged, and playback continues.
+        /// exception is logged, and playback continues.
         /// </summary>
         private void updatePictureBoxAnim(Object senderObject, DoWorkEventArgs dwea)
         {
-            int counter = 0;
             BackgroundWorker muhBGW = (senderObject as BackgroundWorker);
 
             while (!muhBGW.CancellationPending)
@@ -243,7 +241,6 @@ namespace Sai_Animation_Assistant_2
                     }
                     catch (Exception e)
                     {
-                        counter++;
                         Console.WriteLine(e.Message);
                         
                     }
@@ -274,7 +271,7 @@ namespace Sai_Animation_Assistant_2
         /// </summary>
         private void BGWProgress(Object senderObject, ProgressChangedEventArgs pcea)
         {
-            toolStripLabelFN.Text = muhAnimation.getFrameName(Int32.Parse(pcea.ProgressPercentage.ToString()));
+            toolStripLabelFN.Text = muhAnimation.getFrameName(pcea.ProgressPercentage);
         }
 
 
@@ -365,7 +362,7 @@ namespace Sai_Animation_Assistant_2
         private void textBoxFPS_TextChanged(object sender, EventArgs e)
         {
             
-            double frameRateTemp = (double) verifyDouble(textBoxFPS.Text);
+            double frameRateTemp = verifyDouble(textBoxFPS.Text);
             
             if (frameRateTemp > 0)
                 frameRate = frameRateTemp;
@@ -407,12 +404,12 @@ namespace Sai_Animation_Assistant_2
 
         private void exportGifToToolStripMenuItem_Click(object sender, EventArgs e)
         {
-            string test = getDirectory();
-            if(test!=null)
+            string directory = getDirectory();
+            if(directory!=null)
             muhImageManips.exportDatGIF(
                 muhAnimation,
                 Convert.ToInt32(frameRate),
-                test,
+                directory,
                 this.Location.X+this.Width/2,
                 this.Location.Y+this.Height/2
                 );

@@ -9,8 +9,8 @@ namespace Sai_Animation_Assistant_2
 {
     class ImageManipStuff
     {
-        Animation animm;
-        ExportingPanel plsw8;
+        Animation exportedAnimation;
+        ExportingPanel exportingPanel;
 
         public ImageManipStuff()
         {
@@ -21,24 +21,22 @@ namespace Sai_Animation_Assistant_2
         /// The loaded image is disposed inside using after being copied, so the file is closed once
         /// this returns.
         /// </summary>
-        public Image getReleasedImage(string directoryPath)
+        public Image getReleasedImage(string filePath)
         {
-            using (Image im = Image.FromFile(directoryPath))
+            using (Image im = Image.FromFile(filePath))
             {
-                Bitmap bmp = new Bitmap(im);
-                return bmp;
+                return new Bitmap(im);
 
             }
         }
 
-        public Image getReleasedImageIfNew(string directoryPath, string modTime)
+        public Image getReleasedImageIfNew(string filePath, string modTime)
         {
-            if (!System.IO.Directory.GetLastWriteTime(directoryPath).ToString().Equals(modTime))
+            if (!System.IO.Directory.GetLastWriteTime(filePath).ToString().Equals(modTime))
             {
-                using (Image im = Image.FromFile(directoryPath))
+                using (Image im = Image.FromFile(filePath))
                 {
-                    Bitmap bmp = new Bitmap(im);
-                    return bmp;
+                    return new Bitmap(im);
 
                 }
             }
@@ -68,18 +66,18 @@ namespace Sai_Animation_Assistant_2
         private void bgwDW(object sender, DoWorkEventArgs e)
         {
 
-            string[] genericlist = e.Argument as string[];
+            string[] options = e.Argument as string[];
 
             NGif.AnimatedGifEncoder enc = new NGif.AnimatedGifEncoder();
-            enc.Start(genericlist[0]);
-            enc.SetDelay(1000 / Int32.Parse(genericlist[4]));
+            enc.Start(options[0]);
+            enc.SetDelay(1000 / Int32.Parse(options[4]));
             enc.SetRepeat(0);
-            enc.SetQuality(Int32.Parse(genericlist[1]));
+            enc.SetQuality(Int32.Parse(options[1]));
 
-            int h = Int32.Parse(genericlist[2]);
-            int w = Int32.Parse(genericlist[3]);
+            int h = Int32.Parse(options[2]);
+            int w = Int32.Parse(options[3]);
 
-            foreach (Bitmap bmp in animm.getAllBitmaps())
+            foreach (Bitmap bmp in exportedAnimation.getAllBitmaps())
             {
                 using (bmp)
                 using (Bitmap resized = resizeMe(bmp, w, h))
@@ -97,7 +95,7 @@ namespace Sai_Animation_Assistant_2
         private void bgwF(Object sender, RunWorkerCompletedEventArgs e)
         {
             Debug.WriteLine("fg");
-            plsw8.Close();
+            exportingPanel.Close();
             if (e.Error != null)
                 MessageBox.Show(e.Error.Message);
         }
@@ -106,7 +104,7 @@ namespace Sai_Animation_Assistant_2
         /// The options dialog is modal. A null returnData means it was cancelled, and nothing is
         /// encoded.
         /// </summary>
-        public void exportDatGIF(Animation anim, int frameDelay, string location, int xx, int yy)
+        public void exportDatGIF(Animation anim, int frameDelay, string location, int centreX, int centreY)
         {
 
             System.ComponentModel.BackgroundWorker muhBGW = new System.ComponentModel.BackgroundWorker();
@@ -115,38 +113,28 @@ namespace Sai_Animation_Assistant_2
             muhBGW.RunWorkerCompleted += new RunWorkerCompletedEventHandler(bgwF);
 
 
-            String dataporary = System.IO.Directory.GetCurrentDirectory();
-
             // Reads the first frame, so at least one frame must be loaded; the export menu items
             // are enabled only after a successful load.
-            string[] ssss = new string[] {
+            string[] optionDefaults = new string[] {
             location,
             frameDelay.ToString(),
             anim.getBitmap(0).Width.ToString(),
             anim.getBitmap(0).Height.ToString()};
 
-            ExportOptions expopt = new ExportOptions(ssss);
+            ExportOptions expopt = new ExportOptions(optionDefaults);
             expopt.ShowDialog();
-            string[] cdata = expopt.returnData;
+            string[] options = expopt.returnData;
 
-            if (cdata != null)
+            if (options != null)
             {
 
-                List<object> yyy = new List<Object>();
+                // bgwDW reads exportedAnimation, so it must be set before the worker starts.
+                exportedAnimation = anim;
 
-                foreach (string p in cdata)
-                {
-                    yyy.Add(p);
-                }
+                muhBGW.RunWorkerAsync(options);
 
-
-                // bgwDW reads animm, so it must be set before the worker starts.
-                animm = anim;
-
-                muhBGW.RunWorkerAsync(cdata);
-
-                plsw8 = new ExportingPanel(xx, yy);
-                plsw8.Show();
+                exportingPanel = new ExportingPanel(centreX, centreY);
+                exportingPanel.Show();
             }
             else
             {
