@@ -344,7 +344,7 @@ Partial Public Class frmWebServisInit
 
   End Sub
 
-  Private Sub btmPomoc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPomoc.Click
+  Private Sub btnPomoc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPomoc.Click
     Dim frmCloudHelp As New frmCloudHelp
     frmCloudHelp.ShowDialog()
     frmCloudHelp.Dispose()
